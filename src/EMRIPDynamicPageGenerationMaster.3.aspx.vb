@@ -1,7 +1,7 @@
 #Region "Imports"
 
-Imports Cylaza.Sysatro.CAS.Core
-Imports Cylaza.Sysatro.CAS.Domain
+Imports Cylaza.Mediware.CAS.Core
+Imports Cylaza.Mediware.CAS.Domain
 Imports System.Xml.Serialization
 Imports System.Web.Script.Serialization
 Imports System.Web.Services

@@ -1,7 +1,7 @@
 Imports System.Web.UI.HtmlControls
 Imports System.Web.UI.WebControls
-Imports Cylaza.Sysatro.CAS.Core
-Imports Cylaza.Sysatro.CAS.Domain
+Imports Cylaza.Mediware.CAS.Core
+Imports Cylaza.Mediware.CAS.Domain
 
 Partial Class EMR_EMRIPDynamicPageGenerationMaster
     Inherits System.Web.UI.Page

@@ -221,7 +221,7 @@ Namespace ASP
             __ctrl.TemplateControl = Me
             __ctrl.ID = "divCommonStyle"
             CType(__ctrl, IAttributeAccessor).SetAttribute("class", "LGBorder LGShadow")
-            CType(__ctrl, IAttributeAccessor).SetAttribute("style", "position: fixed; color: Black; height: 334px; width: 470px; display: none; border: 1px solid rgb(136, 85, 85); background-color: rgb(241, 241, 241); z-index: 1; padding: 3px; z-index: 101;")
+            CType(__ctrl, IAttributeAccessor).SetAttribute("style", "position: fixed; color: Black; height: 334px; width: 470px; display: none; border: 1px solid rgb(136, 85, 85); background-color: rgb(241, 241, 241); padding: 3px; z-index: 101;")
             Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
             __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(108255, 609, True))
             __parser.AddParsedSubObject(Me.__BuildControltxtCommonStyles())
@@ -255,7 +255,7 @@ Namespace ASP
             __ctrl.TemplateControl = Me
             __ctrl.ID = "divCommonScript"
             CType(__ctrl, IAttributeAccessor).SetAttribute("class", "LGBorder LGShadow")
-            CType(__ctrl, IAttributeAccessor).SetAttribute("style", "position: fixed; color: Black; height: 334px; width: 470px; display: none; border: 1px solid rgb(136, 85, 85); background-color: rgb(241, 241, 241); z-index: 1; padding: 3px; z-index: 101;")
+            CType(__ctrl, IAttributeAccessor).SetAttribute("style", "position: fixed; color: Black; height: 334px; width: 470px; display: none; border: 1px solid rgb(136, 85, 85); background-color: rgb(241, 241, 241); padding: 3px; z-index: 101;")
             Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
             __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(108864, 610, True))
             __parser.AddParsedSubObject(Me.__BuildControltxtCommonScript())
@@ -303,7 +303,7 @@ Namespace ASP
             __ctrl.TemplateControl = Me
             __ctrl.ID = "divScripts"
             CType(__ctrl, IAttributeAccessor).SetAttribute("class", "LGBorder LGShadow")
-            CType(__ctrl, IAttributeAccessor).SetAttribute("style", "position: fixed; color: Black; height: 517px; width: 634px; display: none; border: 1px solid rgb(136, 85, 85); background-color: rgb(241, 241, 241); z-index: 1; padding: 3px; z-index: 101;")
+            CType(__ctrl, IAttributeAccessor).SetAttribute("style", "position: fixed; color: Black; height: 517px; width: 634px; display: none; border: 1px solid rgb(136, 85, 85); background-color: rgb(241, 241, 241); padding: 3px; z-index: 101;")
             Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
             __parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                        "))
             __parser.AddParsedSubObject(Me.__BuildControlhidSelEdSlno())
