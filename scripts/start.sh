@@ -26,7 +26,7 @@ stop() { [ -f "$RUN/$1.pid" ] && kill "$(cat "$RUN/$1.pid")" 2>/dev/null || true
 
 # FTP server for image uploads, serving the folder nginx serves as /images/.
 stop ftp
-nohup python3 -m pyftpdlib -i 127.0.0.1 -p "$FTP_PORT" -w -d "$RUN/ftp" -u emrftp -P emrftp -r 60000-60100 >"$RUN/ftp.log" 2>&1 &
+nohup /usr/bin/python3 -m pyftpdlib -i 127.0.0.1 -p "$FTP_PORT" -w -d "$RUN/ftp" -u emrftp -P emrftp -r 60000-60100 >"$RUN/ftp.log" 2>&1 &
 echo $! >"$RUN/ftp.pid"
 
 # ASP.NET on Mono behind nginx.

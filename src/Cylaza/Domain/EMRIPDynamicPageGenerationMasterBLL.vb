@@ -17,8 +17,9 @@ Namespace Cylaza.Mediware.CAS.Domain
             " UNION ALL" &
             " SELECT c.*, t.lvl + 1, t.path || ARRAY[1, c.edn_order, c.edn_slno]" &
             " FROM emr_dynamic_page c JOIN tree t ON c.edn_parentslno = t.edn_slno)" &
-            " SELECT edn_slno, edn_type, edc_desc, edn_parentslno, edn_parentform, edn_order, edn_active, edc_repkey, emc_type," &
-            " edc_controltype, edc_controldata, edc_controlstyle, edc_mandatory, edc_controlscript, lvl AS ""LEVEL""" &
+            " SELECT edn_slno AS ""EDN_SLNO"", edn_type AS ""EDN_TYPE"", edc_desc AS ""EDC_DESC"", edn_parentslno AS ""EDN_PARENTSLNO"", edn_parentform AS ""EDN_PARENTFORM"","  &
+            " edn_order AS ""EDN_ORDER"", edn_active AS ""EDN_ACTIVE"", edc_repkey AS ""EDC_REPKEY"", emc_type AS ""EMC_TYPE"", edc_controltype AS ""EDC_CONTROLTYPE"","  &
+            " edc_controldata AS ""EDC_CONTROLDATA"", edc_controlstyle AS ""EDC_CONTROLSTYLE"", edc_mandatory AS ""EDC_MANDATORY"", edc_controlscript AS ""EDC_CONTROLSCRIPT"", lvl AS ""LEVEL""" &
             " FROM tree ORDER BY path"
 
         Private Const SiblingsSql As String =
@@ -66,7 +67,7 @@ Namespace Cylaza.Mediware.CAS.Domain
         ''' <summary>The controls of the prior form of the form, of the given control type when one is given.</summary>
         Public Function GetControlsofPrior(ByVal sType As String, ByVal sControlType As String) As DataTable
             Using db As New DataAccess()
-                Return db.Table("SELECT p.edc_desc, p.edn_slno, p.edn_type FROM emr_dynamic_page p" &
+                Return db.Table("SELECT p.edc_desc AS ""EDC_DESC"", p.edn_slno AS ""EDN_SLNO"", p.edn_type AS ""EDN_TYPE"" FROM emr_dynamic_page p" &
                                 " JOIN emr_dynamic_page f ON p.edn_type = f.edn_parentform" &
                                 " WHERE f.edn_type = @p0 AND f.edc_controltype IS NULL AND p.edc_controltype IS NOT NULL" &
                                 " AND (@p1 = '' OR p.edc_controltype = @p1) ORDER BY p.edn_order, p.edn_slno", DataAccess.Num(sType), sControlType & "")

@@ -8,7 +8,7 @@ Namespace Cylaza.Mediware.CAS.Domain
 
         Public Function GetAllSubMenu(ByVal sModuleCode As String, ByVal sMenuType As String) As DataTable
             Using db As New DataAccess()
-                Return db.Table("SELECT nmain_menu, submenu_name FROM web_submenu WHERE module_code = @p0 AND tree_id = @p1 ORDER BY nmain_menu", sModuleCode, sMenuType)
+                Return db.Table("SELECT nmain_menu AS ""NMAIN_MENU"", submenu_name AS ""SUBMENU_NAME"" FROM web_submenu WHERE module_code = @p0 AND tree_id = @p1 ORDER BY nmain_menu", sModuleCode, sMenuType)
             End Using
         End Function
 
@@ -19,7 +19,7 @@ Namespace Cylaza.Mediware.CAS.Domain
         ''' </summary>
         Public Function GetUserMenuData(ByVal sHoCode As String, ByVal sUserCode As String, ByVal sUserName As String, ByVal sModuleCode As String, ByVal sMenuKind As String, ByVal sFilter As String) As DataTable
             Using db As New DataAccess()
-                Return db.Table("SELECT menuname, menuurl FROM web_menu WHERE module_code = @p0 AND menuname LIKE '%' || @p1 || '%' ORDER BY menuname", sModuleCode, sFilter & "")
+                Return db.Table("SELECT menuname AS ""MENUNAME"", menuurl AS ""MENUURL"" FROM web_menu WHERE module_code = @p0 AND menuname LIKE '%' || @p1 || '%' ORDER BY menuname", sModuleCode, sFilter & "")
             End Using
         End Function
 

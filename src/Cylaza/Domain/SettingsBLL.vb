@@ -34,7 +34,7 @@ Namespace Cylaza.Mediware.CAS.Domain
         ''' <summary>Templates whose type is in the list, given as quoted, comma-separated SQL literals.</summary>
         Public Function GetTemplatesByType(ByVal sTypeList As String) As DataTable
             Using db As New DataAccess()
-                Return db.Table("SELECT tmc_type, tmc_desc FROM emr_item_template WHERE tmc_type IN (" & sTypeList & ") ORDER BY tmc_slno")
+                Return db.Table("SELECT tmc_type AS ""TMC_TYPE"", tmc_desc AS ""TMC_DESC"" FROM emr_item_template WHERE tmc_type IN (" & sTypeList & ") ORDER BY tmc_slno")
             End Using
         End Function
     End Class
