@@ -270,7 +270,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
                                 Dim _CbValue() As String = _DtTree.Rows(i).Item("EDC_CONTROLDATA").ToString.Split("|")
 
-                                If _CbValue(0) = "T" Then
+                                If _CbValue(0) = "<T>" Then
                                     NewGenControl.Checked = True
                                 Else
                                     NewGenControl.Checked = False

@@ -123,6 +123,8 @@ Public Class DesignerJobsTests
         Next
         Assert.Equal(oCases.Length + 1, b.Design().Count) ' a jump check box shows its box and its group
         Assert.Contains("Prior note", b.Html)
+        Dim sCheckBox As String = Db.Scalar("SELECT edn_slno FROM emr_dynamic_page WHERE edn_type = @p0 AND edc_controltype = 'NORMALCHECKBOX'", CInt(sType)) & ""
+        Assert.Matches("<input[^>]*id=""" & sCheckBox & """[^>]*checked=""checked""", b.Html)
 
         b.Post("imgBtnCallControlAdd", "")
         b.Post("", "btnAddControl", "txtControlLabel", " ", "OptControlType", "txtbox")
