@@ -79,6 +79,11 @@ Public Class Browser
         Return Fields("hdnPageType")
     End Function
 
+    ''' <summary>Opens a form through its button in the form list.</summary>
+    Public Sub OpenForm(ByVal sName As String)
+        Post("", Regex.Match(Html, "name=""([^""]+)""[^>]*data-pagelabel=""" & sName & """").Groups(1).Value)
+    End Sub
+
     ''' <summary>Adds a control through imgBtnCallControlAdd and btnAddControl; answers its serial number.</summary>
     Public Function AddControl(ByVal sLabel As String, ByVal sType As String, ByVal ParamArray sPairs As String()) As String
         Post("imgBtnCallControlAdd", "")

@@ -79,8 +79,8 @@ Public Class DesignerJobsTests
         Assert.Contains("data-pagelabel=""" & sIp & """", oList.Html)
         Assert.DoesNotContain("data-pagelabel=""" & sOp & """", oList.Html)
         oList.Post("rdoOpList", "", "DynList", "rdoOpList")
-        Dim sButton As String = Regex.Match(oList.Html, "name=""([^""]+)""[^>]*data-pagelabel=""" & sOp & """").Groups(1).Value
-        oList.Post("", sButton, "chkRunscript", "on")
+        oList.Fields("chkRunscript") = "on"
+        oList.OpenForm(sOp)
 
         Assert.Equal(sType, oList.Fields("hdnPageType"))
         Assert.Equal({sFirst, "G " & sGroup, sChild, sLast}, oList.Design())
@@ -149,9 +149,11 @@ Public Class DesignerJobsTests
     <Fact>
     Public Sub EditControl_FillsEditorAndUpdates_RefusedWithSavedDataOrAsJumpCheckBox()
         Dim b As New Browser()
-        b.NewForm(UniqueName("Edit"))
+        Dim sName As String = UniqueName("Edit")
+        b.NewForm(sName)
         Dim sSlno As String = b.AddControl("Pulse", "txtbox", "txtDefaultText", "72", "chkMandatory", "on")
-        b.Post("", "btnShowAddCntrl", "hdnEdnSlno", sSlno)
+        b.OpenForm(sName)
+        b.Post("", Regex.Match(b.Html, "<input[^>]*name=""([^""]+BtnEdit)""[^>]*data-ednslno=""" & sSlno & """").Groups(1).Value)
         Assert.Equal({"Pulse", "txtbox", "72", "on"}, {b.Fields("txtControlLabel"), b.Fields("OptControlType"), b.Fields("txtDefaultText"), b.Fields("chkMandatory")})
         b.Post("", "btnAddControl", "txtControlLabel", "Pulse rate", "txtDefaultText", "80", "hidMadeChanges", "1")
         Assert.Contains("Info: Control updated", b.Messages())
