@@ -45,6 +45,7 @@ http {
     listen 127.0.0.1:$WEB_PORT;
     root $ROOT/src;
     location /images/ { alias $RUN/ftp/; }
+    location ~* ^/(App_Data|bin)/ { return 404; }
     location / {
       fastcgi_pass 127.0.0.1:$FCGI_PORT;
       include /etc/nginx/fastcgi_params;
