@@ -79,6 +79,11 @@ Public Class Browser
         Return Fields("hdnPageType")
     End Function
 
+    ''' <summary>A form name no other test uses.</summary>
+    Public Shared Function UniqueName(ByVal sPrefix As String) As String
+        Return sPrefix & " " & Guid.NewGuid().ToString("N").Substring(0, 8)
+    End Function
+
     ''' <summary>Opens a form through its button in the form list.</summary>
     Public Sub OpenForm(ByVal sName As String)
         Post("", Regex.Match(Html, "name=""([^""]+)""[^>]*data-pagelabel=""" & sName & """").Groups(1).Value)

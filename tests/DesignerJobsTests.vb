@@ -3,10 +3,6 @@ Imports System.Text.RegularExpressions
 ''' <summary>Jobs 1-9 of the designer, driven through the running host as a browser drives them.</summary>
 Public Class DesignerJobsTests
 
-    Private Shared Function UniqueName(ByVal sPrefix As String) As String
-        Return sPrefix & " " & Guid.NewGuid().ToString("N").Substring(0, 8)
-    End Function
-
     ''' <summary>The markup of the div that holds sMarker, up to its balanced closing tag.</summary>
     Private Shared Function DivOf(ByVal sHtml As String, ByVal sMarker As String) As String
         Dim nStart As Integer = sHtml.LastIndexOf("<div", sHtml.IndexOf(sMarker), StringComparison.Ordinal)
@@ -20,7 +16,7 @@ Public Class DesignerJobsTests
 
     <Fact>
     Public Sub OpenDesigner_SendsToSignIn_ThenShowsSubMenusAndOpForms()
-        Dim sForm As String = UniqueName("Open")
+        Dim sForm As String = Browser.UniqueName("Open")
         Call New Browser().NewForm(sForm)
 
         Dim oAnonymous As New Browser("")
@@ -38,7 +34,7 @@ Public Class DesignerJobsTests
 
     <Fact>
     Public Sub CreateForm_RefusesBadNames_ThenStoresMenuItemAndStartRow()
-        Dim sName As String = UniqueName("Create")
+        Dim sName As String = Browser.UniqueName("Create")
         Dim b As New Browser()
         b.NewForm("   ")
         Assert.Contains("Warning: Enter valid page name", b.Messages())
@@ -61,7 +57,7 @@ Public Class DesignerJobsTests
 
     <Fact>
     Public Sub ListAndOpenForm_RendersNestedDesignWithStylesAndScripts()
-        Dim sOp As String = UniqueName("List OP"), sIp As String = UniqueName("List IP")
+        Dim sOp As String = Browser.UniqueName("List OP"), sIp As String = Browser.UniqueName("List IP")
         Dim b As New Browser()
         Call New Browser().NewForm(sIp, "newpage", "rdoIp")
         Dim sType As String = b.NewForm(sOp)
@@ -98,10 +94,10 @@ Public Class DesignerJobsTests
     <Fact>
     Public Sub AddControl_StoresEachTypeAsEncoded_InsertsBeforeAndAfter_AndAddsChildren()
         Dim oPrior As New Browser()
-        Dim sPriorType As String = oPrior.NewForm(UniqueName("Prior"))
+        Dim sPriorType As String = oPrior.NewForm(Browser.UniqueName("Prior"))
         Dim sPriorControl As String = oPrior.AddControl("Prior note", "txtbox")
         Dim b As New Browser()
-        Dim sType As String = b.NewForm(UniqueName("Add"), "hidPriorPage", sPriorType)
+        Dim sType As String = b.NewForm(Browser.UniqueName("Add"), "hidPriorPage", sPriorType)
         Dim oCases As String()() = {
             ({"txtbox", "TEXTBOX", "36.6", "txtDefaultText", "36.6"}), ({"dttxtbox", "DATETEXTBOX", "d/m/Y", "selDefaultDateFormat", "d/m/Y"}),
             ({"numtxtbox", "NUMBERTEXTBOX", "7", "txtDefaultText", "7"}), ({"freetextbox", "TEXTAREA", "free", "txtDefaultText", "free"}),
@@ -149,7 +145,7 @@ Public Class DesignerJobsTests
     <Fact>
     Public Sub EditControl_FillsEditorAndUpdates_RefusedWithSavedDataOrAsJumpCheckBox()
         Dim b As New Browser()
-        Dim sName As String = UniqueName("Edit")
+        Dim sName As String = Browser.UniqueName("Edit")
         b.NewForm(sName)
         Dim sSlno As String = b.AddControl("Pulse", "txtbox", "txtDefaultText", "72", "chkMandatory", "on")
         b.OpenForm(sName)
@@ -173,7 +169,7 @@ Public Class DesignerJobsTests
     <Fact>
     Public Sub RemoveControl_RefusedWithChildrenOrSavedData_ElseGone()
         Dim b As New Browser()
-        b.NewForm(UniqueName("Remove"))
+        b.NewForm(Browser.UniqueName("Remove"))
         Dim sGroup As String = b.AddControl("Group", "newdiv")
         b.Post("", "btnShowAddCntrl", "hdnEdnSlno", sGroup)
         b.Post("", "btnAddChild")
@@ -199,7 +195,7 @@ Public Class DesignerJobsTests
     <Fact>
     Public Sub MoveControl_SwapsWithNeighbouringSibling()
         Dim b As New Browser()
-        b.NewForm(UniqueName("Move"))
+        b.NewForm(Browser.UniqueName("Move"))
         Dim sA As String = b.AddControl("A", "txtbox"), sB As String = b.AddControl("B", "txtbox"), sC As String = b.AddControl("C", "txtbox")
         b.Post("", "btnMoveUp", "hdnEdnSlno", sC)
         Assert.Equal({sA, sC, sB}, b.Design())
@@ -210,7 +206,7 @@ Public Class DesignerJobsTests
     <Fact>
     Public Sub SaveForm_MarksItsRowsActive()
         Dim b As New Browser()
-        Dim sType As String = b.NewForm(UniqueName("Save"))
+        Dim sType As String = b.NewForm(Browser.UniqueName("Save"))
         b.AddControl("A", "txtbox")
         Assert.Equal(0L, Db.Scalar("SELECT COUNT(*) FROM emr_dynamic_page WHERE edn_type = @p0 AND edn_active = 1", CInt(sType)))
         b.Post("btSave", "")
@@ -220,7 +216,7 @@ Public Class DesignerJobsTests
 
     <Fact>
     Public Sub StartAfresh_ClearsDesignerAndReloadsPriorForms()
-        Dim sName As String = UniqueName("Fresh")
+        Dim sName As String = Browser.UniqueName("Fresh")
         Dim b As New Browser()
         b.NewForm(sName)
         b.AddControl("A", "txtbox")

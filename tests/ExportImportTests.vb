@@ -8,10 +8,6 @@ Public Class ExportImportTests
 
     Private Shared ReadOnly PngBytes As Byte() = {137, 80, 78, 71, 13, 10, 26, 10, 1, 2, 3, 4}
 
-    Private Shared Function UniqueName(ByVal sPrefix As String) As String
-        Return sPrefix & " " & Guid.NewGuid().ToString("N").Substring(0, 8)
-    End Function
-
     Private Shared Function Answer(ByVal sJson As String) As Dictionary(Of String, String)
         Return New JavaScriptSerializer().Deserialize(Of Dictionary(Of String, Dictionary(Of String, String)))(sJson)("d")
     End Function
@@ -51,7 +47,7 @@ Public Class ExportImportTests
         oEmpty.Post("btnExportXMLData", "")
         Assert.Contains("Info: No form selected for export", oEmpty.Messages())
 
-        Dim sName As String = UniqueName("Export")
+        Dim sName As String = Browser.UniqueName("Export")
         Dim b As New Browser()
         Dim sType As String = DesignForm(b, sName)
         b.Post("btnExportXMLData", "")
@@ -77,7 +73,7 @@ Public Class ExportImportTests
     <Fact>
     Public Sub ImportForm_StoresExportedFormUnderNewTypeWithImagesTemplatesAndMenu_RefusesNonForms()
         Dim b As New Browser()
-        Dim sType As String = DesignForm(b, UniqueName("Source"))
+        Dim sType As String = DesignForm(b, Browser.UniqueName("Source"))
         b.Post("btnExportXMLData", "")
         Dim bXml As Byte() = Text.Encoding.UTF8.GetBytes(b.Html)
 
@@ -87,7 +83,7 @@ Public Class ExportImportTests
         oImport.PostFile("btnUploadXMl", "", "fileupXML", bXml, "setosub", "rdoSetToSub", "hidSubMenu", "")
         Assert.Contains("Warning: Select a menu", oImport.Messages())
 
-        Dim sName As String = UniqueName("Imported")
+        Dim sName As String = Browser.UniqueName("Imported")
         oImport.PostFile("btnUploadXMl", "", "fileupXML", bXml, "setosub", "rdoSetToSub", "hidSubMenu", "2", "txtXMLPageName", sName)
         Assert.Contains("Info: Form imported successfully", oImport.Messages())
         Dim sNew As String = oImport.Fields("hdnPageType")
@@ -107,7 +103,7 @@ Public Class ExportImportTests
     <Fact>
     Public Sub PageMethods_StoreAndFetchCommonStyleScriptAndControlScript()
         Dim b As New Browser()
-        Dim sType As String = b.NewForm(UniqueName("Methods"))
+        Dim sType As String = b.NewForm(Browser.UniqueName("Methods"))
         Dim sSlno As String = b.AddControl("Temp", "txtbox")
         Assert.Equal("0", Answer(b.PageMethod("SavePageCommonStyle", "{""PageType"":"""",""CommonStyle"":""x""}"))("Flag"))
         Assert.Equal("0", Answer(b.PageMethod("SavePageCommonScript", "{""PageType"":"""",""CommonScript"":""x""}"))("Flag"))
@@ -127,7 +123,7 @@ Public Class ExportImportTests
 
     <Fact>
     Public Sub LoadModuleSubmenu_ListsSubMenusActionsAndForms()
-        Dim sOp As String = UniqueName("Module OP")
+        Dim sOp As String = Browser.UniqueName("Module OP")
         Dim b As New Browser()
         b.NewForm(sOp)
         Dim oCare As Dictionary(Of String, String) = Answer(b.PageMethod("LoadModuleSubmenu", "{""_ModuleCode"":""CR"",""_MenuType"":""PM"",""_IpOpOr"":""O""}"))

@@ -22,6 +22,8 @@ Namespace Cylaza.Mediware.CAS.Domain
             " edc_controldata AS ""EDC_CONTROLDATA"", edc_controlstyle AS ""EDC_CONTROLSTYLE"", edc_mandatory AS ""EDC_MANDATORY"", edc_controlscript AS ""EDC_CONTROLSCRIPT"", lvl AS ""LEVEL""" &
             " FROM tree ORDER BY path"
 
+        Private Const NewTypeSql As String = "SELECT COALESCE(MAX(edn_type), 0) + 1 FROM emr_dynamic_page"
+
         Private Const SiblingsSql As String =
             " FROM emr_dynamic_page s WHERE s.edn_type = @p0 AND s.edc_controltype IS NOT NULL AND s.edn_parentslno IS NOT DISTINCT FROM @p1::int"
 
@@ -76,7 +78,7 @@ Namespace Cylaza.Mediware.CAS.Domain
 
         Public Function GetNewTypeIdForMasterPage() As String
             Using db As New DataAccess()
-                Return CStr(db.Scalar("SELECT COALESCE(MAX(edn_type), 0) + 1 FROM emr_dynamic_page"))
+                Return CStr(db.Scalar(NewTypeSql))
             End Using
         End Function
 
@@ -92,8 +94,11 @@ Namespace Cylaza.Mediware.CAS.Domain
                                                  Dim nOrder As Integer = 0
                                                  If Not String.IsNullOrEmpty(dto.EdcControlType) Then
                                                      Dim sAction As String = UCase(Left(dto.InsertAction & "", 1))
-                                                     Dim dtSel As DataTable = db.Table("SELECT edn_order, edn_parentslno FROM emr_dynamic_page WHERE edn_slno = @p0 AND edn_type = @p1", DataAccess.Num(dto.SelId), oType)
-                                                     If (sAction = "B" Or sAction = "A") And dtSel.Rows.Count > 0 Then
+                                                     Dim dtSel As New DataTable()
+                                                     If sAction = "B" Or sAction = "A" Then
+                                                         dtSel = db.Table("SELECT edn_order, edn_parentslno FROM emr_dynamic_page WHERE edn_slno = @p0 AND edn_type = @p1", DataAccess.Num(dto.SelId), oType)
+                                                     End If
+                                                     If dtSel.Rows.Count > 0 Then
                                                          oParent = dtSel.Rows(0)("edn_parentslno")
                                                          nOrder = CInt(dtSel.Rows(0)("edn_order")) + If(sAction = "A", 1, 0)
                                                          db.Execute("UPDATE emr_dynamic_page SET edn_order = edn_order + 1 WHERE edn_slno IN (SELECT s.edn_slno" & SiblingsSql & " AND s.edn_order >= @p2)", oType, oParent, nOrder)
@@ -278,7 +283,7 @@ Namespace Cylaza.Mediware.CAS.Domain
             Dim nType As Integer = 0
             If Not Attempt("ImportForm", Function()
                                              Using db As New DataAccess(True)
-                                                 nType = CInt(db.Scalar("SELECT COALESCE(MAX(edn_type), 0) + 1 FROM emr_dynamic_page"))
+                                                 nType = CInt(db.Scalar(NewTypeSql))
                                                  Dim dicSlno As New Dictionary(Of String, Integer)
                                                  Dim oStart As EMRIPDynamicPageGenerationMasterDto = lstControls.First(Function(c) String.IsNullOrEmpty(c.EdcControlType))
                                                  oStart.EdcDesc = "PageStartFor_" & nType
