@@ -147,13 +147,13 @@ Public Class DesignerJobsTests
         Dim b As New Browser()
         Dim sName As String = Browser.UniqueName("Edit")
         b.NewForm(sName)
-        Dim sSlno As String = b.AddControl("Pulse", "txtbox", "txtDefaultText", "72", "chkMandatory", "on")
+        Dim sSlno As String = b.AddControl("Pt's pulse", "txtbox", "txtDefaultText", "72", "chkMandatory", "on")
         b.OpenForm(sName)
         b.Post("", Regex.Match(b.Html, "<input[^>]*name=""([^""]+BtnEdit)""[^>]*data-ednslno=""" & sSlno & """").Groups(1).Value)
-        Assert.Equal({"Pulse", "txtbox", "72", "on"}, {b.Fields("txtControlLabel"), b.Fields("OptControlType"), b.Fields("txtDefaultText"), b.Fields("chkMandatory")})
-        b.Post("", "btnAddControl", "txtControlLabel", "Pulse rate", "txtDefaultText", "80", "hidMadeChanges", "1")
+        Assert.Equal({"Pt's pulse", "txtbox", "72", "on"}, {b.Fields("txtControlLabel"), b.Fields("OptControlType"), b.Fields("txtDefaultText"), b.Fields("chkMandatory")})
+        b.Post("", "btnAddControl", "txtControlLabel", "Pt's pulse rate", "txtDefaultText", "80", "hidMadeChanges", "1")
         Assert.Contains("Info: Control updated", b.Messages())
-        Assert.Equal("Pulse rate|80|Y", Db.Scalar("SELECT edc_desc || '|' || edc_controldata || '|' || edc_mandatory FROM emr_dynamic_page WHERE edn_slno = @p0", CInt(sSlno)))
+        Assert.Equal("Pt's pulse rate|80|Y", Db.Scalar("SELECT edc_desc || '|' || edc_controldata || '|' || edc_mandatory FROM emr_dynamic_page WHERE edn_slno = @p0", CInt(sSlno)))
 
         b.Post("", "btnShowAddCntrl", "hdnEdnSlno", sSlno)
         b.Post("", "btnAddControl", "OptControlType", "subbox")
@@ -163,7 +163,7 @@ Public Class DesignerJobsTests
         b.Post("", "btnShowAddCntrl", "hdnEdnSlno", sSlno)
         b.Post("", "btnAddControl", "txtControlLabel", "Heart rate", "hidMadeChanges", "1")
         Assert.Contains("Warning: Cannot modify control, Control has saved data", b.Messages())
-        Assert.Equal("Pulse rate", Db.Scalar("SELECT edc_desc FROM emr_dynamic_page WHERE edn_slno = @p0", CInt(sSlno)))
+        Assert.Equal("Pt's pulse rate", Db.Scalar("SELECT edc_desc FROM emr_dynamic_page WHERE edn_slno = @p0", CInt(sSlno)))
     End Sub
 
     <Fact>

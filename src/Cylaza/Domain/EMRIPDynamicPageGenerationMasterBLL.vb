@@ -84,7 +84,8 @@ Namespace Cylaza.Mediware.CAS.Domain
 
         ''' <summary>
         ''' Stores a new row. A control goes last among its siblings, or right before (InsertAction
-        ''' B) or after (A) the control SelId, among that control's siblings.
+        ''' B) or after (A) the control SelId, among that control's siblings. The caption comes
+        ''' escaped for an SQL string literal and is stored as that literal reads.
         ''' </summary>
         Public Function AddControl(ByVal dto As EMRIPDynamicPageGenerationMasterDto) As Boolean
             Return Attempt("AddControl", Function()
@@ -106,28 +107,29 @@ Namespace Cylaza.Mediware.CAS.Domain
                                                          nOrder = CInt(db.Scalar("SELECT COALESCE(MAX(s.edn_order), 0) + 1" & SiblingsSql, oType, oParent))
                                                      End If
                                                  End If
-                                                 InsertRow(db, dto, oType, oParent, nOrder, 0)
+                                                 InsertRow(db, dto, dto.EdcDesc.Replace("''", "'"), oType, oParent, nOrder, 0)
                                                  db.Commit()
                                                  Return True
                                              End Using
                                          End Function)
         End Function
 
-        Private Function InsertRow(ByVal db As DataAccess, ByVal dto As EMRIPDynamicPageGenerationMasterDto, ByVal oType As Object, ByVal oParent As Object, ByVal nOrder As Integer, ByVal nActive As Integer) As Integer
+        Private Function InsertRow(ByVal db As DataAccess, ByVal dto As EMRIPDynamicPageGenerationMasterDto, ByVal sDesc As String, ByVal oType As Object, ByVal oParent As Object, ByVal nOrder As Integer, ByVal nActive As Integer) As Integer
             Return CInt(db.Scalar("INSERT INTO emr_dynamic_page (edn_type, edc_desc, edn_parentslno, edn_parentform, edn_order, edn_active, edc_repkey, emc_type," &
                                   " edc_controltype, edc_controldata, edc_controlstyle, edc_mandatory, edc_controlscript, edn_templateslno, edc_usercode)" &
                                   " VALUES (@p0, @p1, @p2::int, @p3::int, @p4, @p5, @p6, @p7, @p8, @p9, @p10, @p11, @p12, @p13::int, @p14) RETURNING edn_slno",
-                                  oType, dto.EdcDesc, oParent, DataAccess.Num(dto.EdnParentForm), nOrder, nActive, dto.EdcRepKey, dto.EmcPageSetType,
+                                  oType, sDesc, oParent, DataAccess.Num(dto.EdnParentForm), nOrder, nActive, dto.EdcRepKey, dto.EmcPageSetType,
                                   If(String.IsNullOrEmpty(dto.EdcControlType), Nothing, dto.EdcControlType), dto.EdcControlData, dto.EdcControlStyle,
                                   dto.EdcMandatory & "", dto.EdcControlScript, DataAccess.Num(dto.EdnTemplateSlno), dto.UserCode))
         End Function
 
+        ''' <summary>Stores the control's new properties; the caption as AddControl stores it.</summary>
         Public Function UpdateControl(ByVal dto As EMRIPDynamicPageGenerationMasterDto) As Boolean
             Return Attempt("UpdateControl", Function()
                                                 Using db As New DataAccess()
                                                     Return db.Execute("UPDATE emr_dynamic_page SET edc_desc = @p1, edc_controltype = @p2, edc_controldata = @p3, edc_controlstyle = @p4," &
                                                                       " edc_mandatory = @p5, edn_templateslno = @p6::int WHERE edn_slno = @p0",
-                                                                      DataAccess.Num(dto.EdnSlno), dto.EdcDesc, dto.EdcControlType, dto.EdcControlData, dto.EdcControlStyle,
+                                                                      DataAccess.Num(dto.EdnSlno), dto.EdcDesc.Replace("''", "'"), dto.EdcControlType, dto.EdcControlData, dto.EdcControlStyle,
                                                                       dto.EdcMandatory & "", DataAccess.Num(dto.EdnTemplateSlno)) > 0
                                                 End Using
                                             End Function)
@@ -288,7 +290,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                                                  Dim oStart As EMRIPDynamicPageGenerationMasterDto = lstControls.First(Function(c) String.IsNullOrEmpty(c.EdcControlType))
                                                  oStart.EdcDesc = "PageStartFor_" & nType
                                                  For Each dto As EMRIPDynamicPageGenerationMasterDto In lstControls
-                                                     dicSlno(dto.EdnSlno) = InsertRow(db, dto, nType, DBNull.Value, CInt(Val(dto.EdnOrder)), CInt(Val(dto.EdnActive)))
+                                                     dicSlno(dto.EdnSlno) = InsertRow(db, dto, dto.EdcDesc, nType, DBNull.Value, CInt(Val(dto.EdnOrder)), CInt(Val(dto.EdnActive)))
                                                  Next
                                                  For Each dto As EMRIPDynamicPageGenerationMasterDto In lstControls.Where(Function(c) c.EdnParentTSlno <> "")
                                                      db.Execute("UPDATE emr_dynamic_page SET edn_parentslno = @p1 WHERE edn_slno = @p0", dicSlno(dto.EdnSlno), dicSlno(dto.EdnParentTSlno))
