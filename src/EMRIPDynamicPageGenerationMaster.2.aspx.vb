@@ -111,11 +111,11 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                     ' Module "WP" gets an address without the leading "../", so its menu link
                     ' resolves from a different base folder than the other modules.
                     If vModule.Trim = "WP" Then
-                        NewFormDto.CMenuURL = "EMR/EMRIPDynamicPageGeneration.aspx?PageType=" + hdnPageType.Value.Trim + "&Title=" + txtPageLabel.Value + "&Module=" + vModule + "&PageAction=" + SelPageAction.Value.Trim + "&PageFor=" + IPOP
+                        NewFormDto.CMenuURL = "EMR/EMRIPDynamicPageGeneration.aspx?PageType=" + hdnPageType.Value.Trim + "&Title=" + Uri.EscapeDataString(txtPageLabel.Value) + "&Module=" + vModule + "&PageAction=" + SelPageAction.Value.Trim + "&PageFor=" + IPOP
                     Else
                         ' Example result:
                         ' "../EMR/EMRIPDynamicPageGeneration.aspx?PageType=12&Title=Notes&Module=GM&PageAction=A&PageFor=IP&SingleUse=False&Maximise=Y".
-                        NewFormDto.CMenuURL = "../EMR/EMRIPDynamicPageGeneration.aspx?PageType=" + hdnPageType.Value.Trim + "&Title=" + txtPageLabel.Value + "&Module=" + vModule + "&PageAction=" + SelPageAction.Value.Trim + "&PageFor=" + IPOP
+                        NewFormDto.CMenuURL = "../EMR/EMRIPDynamicPageGeneration.aspx?PageType=" + hdnPageType.Value.Trim + "&Title=" + Uri.EscapeDataString(txtPageLabel.Value) + "&Module=" + vModule + "&PageAction=" + SelPageAction.Value.Trim + "&PageFor=" + IPOP
                     End If
                     ' SingleUse is always appended, as True or False. Template and Maximise are
                     ' appended only when their boxes are checked.

@@ -191,7 +191,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                 _genFun.RunScript(Me, "$('#div_AltDefaultLabel').hide();", False)
                 _genFun.RunScript(Me, "$('#div_DefaultLabel').html('Options');", False)
                 _genFun.RunScript(Me, "$('#txtDefaultText').show();", False)
-                _genFun.RunScript(Me, "ToolTipSet('txtDefaultText', 'seperate your options with  """ & "|" & """,  eg: """ & "|option1|option2|...);""", False)
+                _genFun.RunScript(Me, "ToolTipSet('txtDefaultText', 'seperate your options with  """ & "|" & """,  eg: """ & "|option1|option2|...""');", False)
                 _genFun.RunScript(Me, "$('#selDefaultDateFormat').hide();", False)
                 _genFun.RunScript(Me, "$('#txtAltDefaultText').hide();", False)
                 _genFun.RunScript(Me, "$('#OptDefaultValue').hide();", False)
@@ -199,17 +199,17 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                 ' The "Mandatory" class is added to the options box for the list-type editors.
                 ' Among these branches only LABEL removes it again.
                 _genFun.RunScript(Me, "$('#txtDefaultText').addClass('Mandatory');", False)
-            ' Neither DROPDOWNLISTS nor DROPDOWN assigns chkMandatory. It keeps its previous
-            ' checked state even though this branch shows the mandatory row.
+            ' DROPDOWNLISTS shows the mandatory row, so it loads the stored flag as the text boxes do.
             Case "DROPDOWNLISTS"
                 OptControlType.Value = "drpdwn"
                 txtDefaultText.Value = _EMRIPDynPageLayOut.EdcControlData
+                chkMandatory.Checked = (_EMRIPDynPageLayOut.EdcMandatory = "Y")
                 _genFun.RunScript(Me, "$('.trMandatory').show();", False)
                 _genFun.RunScript(Me, "$('#div_DefaultLabel').show();", False)
                 _genFun.RunScript(Me, "$('#div_AltDefaultLabel').hide();", False)
                 _genFun.RunScript(Me, "$('#div_DefaultLabel').html('Options');", False)
                 _genFun.RunScript(Me, "$('#txtDefaultText').show();", False)
-                _genFun.RunScript(Me, "ToolTipSet('txtDefaultText', 'seperate your options with  """ & "|" & """,  eg: """ & "|option1|option2|...);""", False)
+                _genFun.RunScript(Me, "ToolTipSet('txtDefaultText', 'seperate your options with  """ & "|" & """,  eg: """ & "|option1|option2|...""');", False)
                 _genFun.RunScript(Me, "$('#selDefaultDateFormat').hide();", False)
                 _genFun.RunScript(Me, "$('#txtAltDefaultText').hide();", False)
                 _genFun.RunScript(Me, "$('#OptDefaultValue').hide();", False)
@@ -230,7 +230,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                 _genFun.RunScript(Me, "$('#div_DefaultLabel').html('Default Options');", False)
                 _genFun.RunScript(Me, "$('#div_AltDefaultLabel').html('Default Text');", False)
                 _genFun.RunScript(Me, "$('#txtDefaultText').show();", False)
-                _genFun.RunScript(Me, "ToolTipSet('txtDefaultText', 'seperate your options with  """ & "|" & """,  eg: """ & "|option1|option2|...);""", False)
+                _genFun.RunScript(Me, "ToolTipSet('txtDefaultText', 'seperate your options with  """ & "|" & """,  eg: """ & "|option1|option2|...""');", False)
                 _genFun.RunScript(Me, "$('#txtAltDefaultText').show();", False)
                 _genFun.RunScript(Me, "$('#chkDispSntnse').hide();", False)
                 _genFun.RunScript(Me, "$('#OptDefaultValue').hide();", False)
@@ -242,6 +242,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                 ' txtAltDefaultText "|a|b". With no ">" in the data, index 1 throws.
                 txtDefaultText.Value = _EMRIPDynPageLayOut.EdcControlData.ToString().Split(">"c)(0)
                 txtAltDefaultText.Value = _EMRIPDynPageLayOut.EdcControlData.ToString().Split(">"c)(1)
+                chkMandatory.Checked = (_EMRIPDynPageLayOut.EdcMandatory = "Y")
                 _genFun.RunScript(Me, "$('.trMandatory').show();", False)
                 _genFun.RunScript(Me, "$('#div_DefaultLabel').show();", False)
                 _genFun.RunScript(Me, "$('#div_AltDefaultLabel').show();", False)
@@ -250,7 +251,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                 _genFun.RunScript(Me, "$('#div_AltDefaultLabel').html('Default Options');", False)
                 _genFun.RunScript(Me, "$('#txtDefaultText').show();", False)
                 _genFun.RunScript(Me, "$('#txtAltDefaultText').show();", False)
-                _genFun.RunScript(Me, "ToolTipSet('txtAltDefaultText', 'seperate your options with  """ & "|" & """,  eg: """ & "|option1|option2|...);""", False)
+                _genFun.RunScript(Me, "ToolTipSet('txtAltDefaultText', 'seperate your options with  """ & "|" & """,  eg: """ & "|option1|option2|...""');", False)
                 _genFun.RunScript(Me, "$('#chkDispSntnse').hide();", False)
                 _genFun.RunScript(Me, "$('#OptDefaultValue').hide();", False)
                 _genFun.RunScript(Me, " $('#txtAltDefaultText').addClass('Mandatory');", False)
@@ -335,6 +336,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                     Else
                         OptDefaultValue.Value = "F"
                     End If
+                    chkDispSntnse.Checked = False
                 End If
                 ' Jump checkboxes, like NEWDIV, can hold child elements, so the add-child button
                 ' is enabled for them.
@@ -447,7 +449,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                 _genFun.RunScript(Me, "$('#div_DefaultLabel').show();", False)
                 _genFun.RunScript(Me, "$('#div_AltDefaultLabel').hide();", False)
                 _genFun.RunScript(Me, "$('#txtDefaultText').show();", False)
-                _genFun.RunScript(Me, "ToolTipSet('txtDefaultText', 'seperate your options with  """ & "|" & """,  eg: """ & "|option1|option2|...);""", False)
+                _genFun.RunScript(Me, "ToolTipSet('txtDefaultText', 'seperate your options with  """ & "|" & """,  eg: """ & "|option1|option2|...""');", False)
                 _genFun.RunScript(Me, "$('#selDefaultDateFormat').hide();", False)
                 _genFun.RunScript(Me, "$('#txtAltDefaultText').hide();", False)
                 _genFun.RunScript(Me, "$('#OptDefaultValue').hide();", False)
@@ -460,7 +462,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                 _genFun.RunScript(Me, "$('#div_DefaultLabel').show();", False)
                 _genFun.RunScript(Me, "$('#div_AltDefaultLabel').hide();", False)
                 _genFun.RunScript(Me, "$('#txtDefaultText').show();", False)
-                _genFun.RunScript(Me, "ToolTipSet('txtDefaultText', 'seperate your options with  """ & "|" & """,  eg: """ & "|option1|option2|...);""", False)
+                _genFun.RunScript(Me, "ToolTipSet('txtDefaultText', 'seperate your options with  """ & "|" & """,  eg: """ & "|option1|option2|...""');", False)
                 _genFun.RunScript(Me, "$('#selDefaultDateFormat').hide();", False)
                 _genFun.RunScript(Me, "$('#txtAltDefaultText').hide();", False)
                 _genFun.RunScript(Me, "$('#OptDefaultValue').hide();", False)

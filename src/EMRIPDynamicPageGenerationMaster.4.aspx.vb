@@ -193,8 +193,8 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
     Protected Sub btFreshPage_ServerClick(sender As Object, e As System.EventArgs) Handles btFreshPage.ServerClick
 
-        _genFun.RunScript(Me, "$('btnUploadXMl').hide();", False)
-        _genFun.RunScript(Me, "$('btNew').show();", False)
+        _genFun.RunScript(Me, "$('#btnUploadXMl').hide();", False)
+        _genFun.RunScript(Me, "$('#btNew').show();", False)
         radNewForm.Checked = True
 
         rdoOp.Checked = True
@@ -285,6 +285,8 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
             If splitlen > 0 Then
                 FnameArrWithExtension(0) = filename.Substring(0, splitlen)
                 FnameArrWithExtension(1) = filename.Substring(splitlen + 1) 'Extension
+            Else
+                FnameArrWithExtension(0) = filename
             End If
 
             filenamechkstr = FnameArrWithExtension(0)
@@ -293,8 +295,8 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                 FnameArrWithExtension(0) = filenamechkstr.Replace(" ", "") 'Remove space in filename
             End If
 
-            FnameWithoutExtension = FnameArrWithExtension(0) & "_" & Date.Now.ToString("ddMMyyyyhhmmss")
-            If FnameArrWithExtension.Length > 1 Then
+            FnameWithoutExtension = FnameArrWithExtension(0) & "_" & Date.Now.ToString("ddMMyyyyHHmmss")
+            If Not IsNothing(FnameArrWithExtension(1)) Then
                 FnameWithoutExtension = FnameWithoutExtension & "." & FnameArrWithExtension(1)
             End If
 
@@ -336,9 +338,11 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
             reqstr.ContentLength = SourceFile.Length
 
             fileStream = reqstr.GetRequestStream()
-            fileStream.Write(SourceFile, 0, SourceFile.Length)
-            fileStream.Close()
+            Using fileStream
+                fileStream.Write(SourceFile, 0, SourceFile.Length)
+            End Using
             ftpFileResponse = DirectCast(reqstr.GetResponse(), FtpWebResponse)
+            ftpFileResponse.Close()
             Return True
 
         Catch ex As WebException
@@ -411,6 +415,10 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
 
             Dim strxml As String = ExportFormAsXml(hdnPageType.Value, blnIsExportImages, blnIsExportTemplates)
+            If strxml = "" Then
+                _genFun.RunScript(Me, "ShowError('Error','Error in exporting form');", False)
+                Exit Sub
+            End If
             Response.ClearContent()
             Response.ContentType = "application/xml"
             Response.AddHeader("content-disposition", "attachment;filename=" & txtpagename.Value & ".xml")

@@ -122,9 +122,9 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
             newImg5.Attributes.Add("data-cntrid", _ControlId)
 
             newTD3.Attributes.Add("Class", "TDisplay Control")
-            ' Setting InnerHtml replaces the cell's child controls with the text, so it must come
+            ' Setting InnerText replaces the cell's child controls with the text, so it must come
             ' before the tooltip is added below or the toolbar would be wiped out.
-            newTD3.InnerHtml = LblName
+            newTD3.InnerText = LblName
 
             newLiInsB.Controls.Add(newImg4)
             newLiMoveUp.Controls.Add(newImg1)

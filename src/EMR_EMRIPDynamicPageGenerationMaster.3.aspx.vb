@@ -155,7 +155,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
                     ' The label text is kept in the name div but hidden. The visible caption is
                     ' the span inside the box, so the value div takes the full width.
-                    CtrlNamediv.InnerHtml = LblName
+                    CtrlNamediv.InnerText = LblName
                     CtrlNamediv.Attributes.Add("style", "display:none")
 
                     Dim _MainDiv As New HtmlGenericControl("div")
@@ -178,7 +178,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
                 Case "NEWDIV"
 
-                    CtrlNamediv.InnerHtml = LblName
+                    CtrlNamediv.InnerText = LblName
                     CtrlNamediv.Attributes.Add("style", "display:none")
 
                     CtrlValueDiv.Controls.Add(_htmlObj)
@@ -201,7 +201,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                     _chckBx.CssClass = "checktextbox"
 
                     Dim _lblText As New Label
-                    _lblText.Text = LblName
+                    _lblText.Text = HttpUtility.HtmlEncode(LblName)
                     CtrlNamediv.Controls.Add(_chckBx)
                     CtrlNamediv.Controls.Add(_lblText)
                     ' Adding "style" replaces the field's whole inline style rather than merging
@@ -223,7 +223,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                     ctrlTD = New HtmlTableCell()
                     ctrlTD.Controls.Add(_chckBx)
                     Dim _lblText As New Label
-                    _lblText.Text = LblName
+                    _lblText.Text = HttpUtility.HtmlEncode(LblName)
                     ctrlTD.Controls.Add(_lblText)
                     ctrlTR.Controls.Add(ctrlTD)
 
@@ -242,9 +242,10 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
                     ctrlTR.Controls.Add(ctrlTD)
                     ctrlTab.Controls.Add(ctrlTR)
+                    CtrlValueDiv.Controls.Add(ctrlTab)
                 Case "DROPDOWNFREETEXT"
 
-                    CtrlNamediv.InnerHtml = LblName
+                    CtrlNamediv.InnerText = LblName
 
                     Dim dv As New HtmlGenericControl("div")
                     dv.Controls.Add(_htmlObj)
@@ -269,7 +270,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                     ToolTipDownLI.Controls.Add(ImgDown)
                     ToolTipMinusLI.Controls.Add(ImgMinus)
                 Case "TEXTDROPDOWN"
-                    CtrlNamediv.InnerHtml = LblName
+                    CtrlNamediv.InnerText = LblName
                     Dim dv As New HtmlGenericControl("div")
                     dv.Style.Add("float", "left")
                     dv.Style.Add("position", "relative")
@@ -298,7 +299,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                     ToolTipMinusLI.Controls.Add(ImgMinus)
 
                 Case "DBLTEXTAREA"
-                    CtrlNamediv.InnerHtml = LblName
+                    CtrlNamediv.InnerText = LblName
 
                     Dim dv As New HtmlGenericControl("div")
                     dv.Style.Add("float", "left")
@@ -327,7 +328,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                     ToolTipMinusLI.Controls.Add(ImgMinus)
                 Case "NORMALCHECKBOX"
 
-                    CtrlNamediv.InnerHtml = LblName
+                    CtrlNamediv.InnerText = LblName
 
                     CtrlValueDiv.Controls.Add(_htmlObj)
 
@@ -339,7 +340,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                     ToolTipMinusLI.Controls.Add(ImgMinus)
 
                 Case "DROPDOWN"
-                    CtrlNamediv.InnerHtml = LblName
+                    CtrlNamediv.InnerText = LblName
 
                     CtrlValueDiv.Controls.Add(_htmlObj)
 
@@ -352,7 +353,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                     ToolTipMinusLI.Controls.Add(ImgMinus)
 
                 Case "DROPDOWNLISTS"
-                    CtrlNamediv.InnerHtml = LblName
+                    CtrlNamediv.InnerText = LblName
 
                     CtrlValueDiv.Controls.Add(_htmlObj)
 
@@ -369,6 +370,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                     _Newbtn.ID = "btn_" & _htmlObj.ID
                     ctrlTD = New HtmlTableCell()
                     ctrlTD.Controls.Add(_Newbtn)
+                    ctrlTR.Controls.Add(ctrlTD)
                     ctrlTD = New HtmlTableCell()
                     ctrlTD.Controls.Add(_htmlObj)
 
@@ -384,13 +386,16 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
                     ctrlTR.Controls.Add(ctrlTD)
                     ctrlTab.Controls.Add(ctrlTR)
+                    CtrlValueDiv.Controls.Add(ctrlTab)
 
                 Case "NEWLABEL"
                     Dim lbl As New Label
                     lbl.ID = "lbl_" & _htmlObj.ID
+                    lbl.Text = HttpUtility.HtmlEncode(LblName)
 
                     ctrlTD = New HtmlTableCell()
                     ctrlTD.Controls.Add(lbl)
+                    ctrlTR.Controls.Add(ctrlTD)
                     ctrlTD = New HtmlTableCell()
                     ctrlTD.Controls.Add(_htmlObj)
 
@@ -406,12 +411,15 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
                     ctrlTR.Controls.Add(ctrlTD)
                     ctrlTab.Controls.Add(ctrlTR)
+                    CtrlValueDiv.Controls.Add(ctrlTab)
                 Case "FULLABEL"
                     Dim lbl As New Label
                     lbl.ID = "lbl_" & _htmlObj.ID
+                    lbl.Text = HttpUtility.HtmlEncode(LblName)
 
                     ctrlTD = New HtmlTableCell()
                     ctrlTD.Controls.Add(lbl)
+                    ctrlTR.Controls.Add(ctrlTD)
                     ctrlTD = New HtmlTableCell()
                     ctrlTD.Controls.Add(_htmlObj)
 
@@ -427,8 +435,9 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
                     ctrlTR.Controls.Add(ctrlTD)
                     ctrlTab.Controls.Add(ctrlTR)
+                    CtrlValueDiv.Controls.Add(ctrlTab)
                 Case "RADIOBUTTONLIST"
-                    CtrlNamediv.InnerHtml = LblName
+                    CtrlNamediv.InnerText = LblName
 
                     CtrlValueDiv.Controls.Add(_htmlObj)
 
@@ -440,7 +449,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                     ToolTipDownLI.Controls.Add(ImgDown)
                     ToolTipMinusLI.Controls.Add(ImgMinus)
                 Case "CHECKBOXLIST"
-                    CtrlNamediv.InnerHtml = LblName
+                    CtrlNamediv.InnerText = LblName
 
                     CtrlValueDiv.Controls.Add(_htmlObj)
 
@@ -454,7 +463,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                 ' This Case matches the kind string exactly as it is spelled here. Callers must
                 ' pass "SEPERATOR".
                 Case "SEPERATOR"
-                    CtrlNamediv.InnerHtml = LblName
+                    CtrlNamediv.InnerText = LblName
 
                     CtrlNamediv.Attributes.Add("style", "display:none")
                     CtrlValueDiv.Controls.Add(_htmlObj)
@@ -467,7 +476,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                     ToolTipDownLI.Controls.Add(ImgDown)
                     ToolTipMinusLI.Controls.Add(ImgMinus)
                 Case "OBJECT"
-                    CtrlNamediv.InnerHtml = LblName
+                    CtrlNamediv.InnerText = LblName
 
                     CtrlNamediv.Attributes.Add("style", "display:none")
                     CtrlValueDiv.Controls.Add(_htmlObj)
@@ -481,7 +490,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                     ToolTipMinusLI.Controls.Add(ImgMinus)
 
                 Case "PAGE"
-                    CtrlNamediv.InnerHtml = LblName
+                    CtrlNamediv.InnerText = LblName
 
                     CtrlNamediv.Attributes.Add("style", "display:none")
                     CtrlValueDiv.Controls.Add(_htmlObj)
@@ -494,7 +503,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                     ToolTipDownLI.Controls.Add(ImgDown)
                     ToolTipMinusLI.Controls.Add(ImgMinus)
                 Case "PRIORFORMCONTROL"
-                    CtrlNamediv.InnerHtml = LblName
+                    CtrlNamediv.InnerText = LblName
 
                     CtrlNamediv.Attributes.Add("style", "display:none;")
                     CtrlValueDiv.Controls.Add(_htmlObj)
@@ -507,7 +516,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                     ToolTipDownLI.Controls.Add(ImgDown)
                     ToolTipMinusLI.Controls.Add(ImgMinus)
                 Case "IMAGE"
-                    CtrlNamediv.InnerHtml = LblName
+                    CtrlNamediv.InnerText = LblName
 
                     CtrlNamediv.Attributes.Add("style", "display:none")
                     CtrlValueDiv.Controls.Add(_htmlObj)
@@ -521,7 +530,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                     ToolTipMinusLI.Controls.Add(ImgMinus)
                 Case "IMAGEEDITOR", "IMAGEDRAW"
                     Dim d2 As New HtmlGenericControl("div")
-                    CtrlNamediv.InnerHtml = LblName
+                    CtrlNamediv.InnerText = LblName
 
                     CtrlNamediv.Attributes.Add("style", "display:none")
                     ' With position:relative on this wrapper, any absolutely positioned content
@@ -539,7 +548,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                     ToolTipMinusLI.Controls.Add(ImgMinus)
 
                 Case "TEXTAREA"
-                    CtrlNamediv.InnerHtml = LblName
+                    CtrlNamediv.InnerText = LblName
                     ' This replaces any inline style the field had. It is pinned to one 20px line,
                     ' with overflow hidden.
                     _htmlObj.Attributes.Add("style", "width: 97%; overflow: hidden; height: 20px;")
@@ -551,7 +560,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                     ToolTipDownLI.Controls.Add(ImgDown)
                     ToolTipMinusLI.Controls.Add(ImgMinus)
                 Case "LABEL"
-                    CtrlNamediv.InnerHtml = LblName
+                    CtrlNamediv.InnerText = LblName
 
                     CtrlValueDiv.Controls.Add(_htmlObj)
 
@@ -564,7 +573,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                     ToolTipMinusLI.Controls.Add(ImgMinus)
 
                 Case Else
-                    CtrlNamediv.InnerHtml = LblName
+                    CtrlNamediv.InnerText = LblName
 
                     CtrlValueDiv.Controls.Add(_htmlObj)
 
@@ -603,8 +612,8 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
             AddLabelForControl = ctrlDiv
 
         Catch ex As Exception
-            ' Errors are not rethrown. The caller receives an empty HtmlTable with no sign of what
-            ' failed.
+            ' Errors are logged, not rethrown. The caller receives an empty HtmlTable.
+            _genFun.AddToLogFile("Method : " & Reflection.MethodBase.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
             AddLabelForControl = New System.Web.UI.HtmlControls.HtmlTable
         End Try
     End Function

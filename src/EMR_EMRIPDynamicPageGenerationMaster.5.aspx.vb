@@ -74,7 +74,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                             Dim _gn As New GenFunction
                             Dim _imageBytes As Byte() = Convert.FromBase64String(_controlData)
 
-                            Dim _uploadName As String = "/DynamicFormTemplates/IMAGE_" & dto.EdnSlno & "_" & DateTime.Now.ToString("yyyyMMddhhmmss") & Rnd(4000) & ".png"
+                            Dim _uploadName As String = "/DynamicFormTemplates/IMAGE_" & dto.EdnSlno & "_" & DateTime.Now.ToString("yyyyMMddHHmmss") & Rnd(4000) & ".png"
                             If _gn.FtpUploadFile(_imageBytes, (dtoHospObj.FtpImagePath & _uploadName), dtoHospObj.FtpUserName, dtoHospObj.FtpPassword) Then
                                 dto.EdcControlData = _uploadName
                             Else
@@ -365,10 +365,10 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                 For i As Integer = 0 To dtSubMenu.Rows.Count - 1
 
                     If i = 0 Then
-                        _mnuData = _menu & "<option  selected='selected' value='" & dtSubMenu.Rows(i).Item("NMAIN_MENU").ToString() & "'>" & dtSubMenu.Rows(i).Item("SUBMENU_NAME").ToString() & "</option>"
+                        _mnuData = _menu & "<option  selected='selected' value='" & dtSubMenu.Rows(i).Item("NMAIN_MENU").ToString() & "'>" & HttpUtility.HtmlEncode(dtSubMenu.Rows(i).Item("SUBMENU_NAME").ToString()) & "</option>"
                         _menu = _mnuData
                     Else
-                        _mnuData = _menu & "<option value='" & dtSubMenu.Rows(i).Item("NMAIN_MENU").ToString() & "'>" & dtSubMenu.Rows(i).Item("SUBMENU_NAME").ToString() & "</option>"
+                        _mnuData = _menu & "<option value='" & dtSubMenu.Rows(i).Item("NMAIN_MENU").ToString() & "'>" & HttpUtility.HtmlEncode(dtSubMenu.Rows(i).Item("SUBMENU_NAME").ToString()) & "</option>"
                         _menu = _mnuData
                     End If
 
@@ -405,7 +405,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
             If _dtMasterPage.Rows.Count > 0 Then
                 For pl As Integer = 0 To _dtMasterPage.Rows.Count - 1
                     If pl = 0 Then _strMasterPageList = _strMasterPageList & "<option selected='selected' value='--Select--'>--Select--</option>"
-                    _strMasterPageList = _strMasterPageList & "<option value='" & _dtMasterPage.Rows(pl).Item("PageType").ToString() & "'>" & _dtMasterPage.Rows(pl).Item("PageLabel").ToString & "</option>"
+                    _strMasterPageList = _strMasterPageList & "<option value='" & _dtMasterPage.Rows(pl).Item("PageType").ToString() & "'>" & HttpUtility.HtmlEncode(_dtMasterPage.Rows(pl).Item("PageLabel").ToString) & "</option>"
                 Next
             Else
                 _strMasterPageList = _strMasterPageList & "<option selected='selected' value='--Select--'>--Select--</option>"

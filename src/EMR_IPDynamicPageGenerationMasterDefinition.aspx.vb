@@ -68,7 +68,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                             _Temp = _DtTree.Rows(i)("EDC_CONTROLSTYLE").ToString
                             If _Temp.Trim.Length > 0 Then
                                 If _Temp.Trim.Substring(_Temp.Trim.Length - 1, 1) = "|" Then
-                                    _Temp = _Temp.Remove(_Temp.Trim.Length - 1, 1)
+                                    _Temp = _Temp.Trim.Remove(_Temp.Trim.Length - 1, 1)
                                 End If
                             End If
 
@@ -527,7 +527,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
                             Case "NEWDIV"
                                 _stackForGroupDivHierarchy.Push(NewDivcontrol)
-                                NewDivcontrol = New HtmlGenericControl
+                                NewDivcontrol = New HtmlGenericControl("div")
 
                                 Dim colid As String = ""
                                 Dim CurrentLevelSlno As String
@@ -722,7 +722,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                                     If IsNothing(priorControls) Then
                                         NewGenControl.InnerHtml = ""
                                     Else
-                                        NewGenControl.InnerHtml = "<b>Prior Form : </b>  " & priorControls.Item("EDC_REPKEY") & " <br/><br/> <b>Object Caption :</b> " & priorControls.Item("EDC_DESC")
+                                        NewGenControl.InnerHtml = "<b>Prior Form : </b>  " & HttpUtility.HtmlEncode(priorControls.Item("EDC_REPKEY")) & " <br/><br/> <b>Object Caption :</b> " & HttpUtility.HtmlEncode(priorControls.Item("EDC_DESC"))
                                     End If
                                 End If
 
@@ -800,7 +800,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                             NewGenControl.Attributes.Add("class", "Control RadioButtonList")
                         ElseIf _DtTree.Rows(i).Item("EDC_CONTROLTYPE") <> "NEWDIV" Then
 
-                            NewGenControl.Attributes.Add("class", "Control")
+                            NewGenControl.Attributes.Add("class", Trim(NewGenControl.Attributes("class") & " Control"))
                         End If
 
 

@@ -34,7 +34,7 @@ Public Class DesignerJobsTests
 
     <Fact>
     Public Sub CreateForm_RefusesBadNames_ThenStoresMenuItemAndStartRow()
-        Dim sName As String = Browser.UniqueName("Create")
+        Dim sName As String = Browser.UniqueName("Create #2")
         Dim b As New Browser()
         b.NewForm("   ")
         Assert.Contains("Warning: Enter valid page name", b.Messages())
@@ -43,7 +43,7 @@ Public Class DesignerJobsTests
 
         Dim sType As String = b.NewForm(sName, "setosub", "rdoSetToSub", "hidSubMenu", "2", "SelPageAction", "Other")
         Assert.Contains("Info: New page created. Add controls", b.Messages())
-        Assert.Equal({"2|../EMR/EMRIPDynamicPageGeneration.aspx?PageType=" & sType & "&Title=" & sName & "&Module=CR&PageAction=Other&PageFor=OP&SingleUse=False|OP"},
+        Assert.Equal({"2|../EMR/EMRIPDynamicPageGeneration.aspx?PageType=" & sType & "&Title=" & sName.Replace(" ", "%20").Replace("#", "%23") & "&Module=CR&PageAction=Other&PageFor=OP&SingleUse=False|OP"},
                      Db.Column("SELECT nmain_menu || '|' || menuurl || '|' || page_for FROM web_menu WHERE menuname = @p0", sName))
         Assert.Equal({"PageStartFor_" & sType & "|" & sName & "|O|Other|true"},
                      Db.Column("SELECT edc_desc || '|' || edc_repkey || '|' || emc_type || '|' || edc_controldata || '|' || (edc_controltype IS NULL)::text FROM emr_dynamic_page WHERE edn_type = @p0", CInt(sType)))
@@ -61,7 +61,7 @@ Public Class DesignerJobsTests
         Dim b As New Browser()
         Call New Browser().NewForm(sIp, "newpage", "rdoIp")
         Dim sType As String = b.NewForm(sOp)
-        Dim sFirst As String = b.AddControl("First", "txtbox", "chkcustomstyle", "on", "txtstyle", "{color:red}")
+        Dim sFirst As String = b.AddControl("First", "txtbox", "chkcustomstyle", "on", "txtstyle", "{color:red}", "chkMandatory", "on")
         Dim sGroup As String = b.AddControl("Group", "newdiv")
         b.Post("", "btnShowAddCntrl", "hdnEdnSlno", sGroup)
         b.Post("", "btnAddChild")
@@ -86,9 +86,21 @@ Public Class DesignerJobsTests
         Assert.Contains(".common{margin:0}", oList.Html)
         Assert.Contains("#divLabel" & sFirst & " {color:red}", oList.Html)
         Assert.Contains("var childScript = 1;", oList.Html)
+        Assert.Matches("<input[^>]*id=""" & sFirst & """[^>]*class=""Mandatory Control""", oList.Html)
 
+        ' Kinds that the wrapper lays out in a table (stored by imports) show their field and caption or button.
+        Dim oKinds As New Dictionary(Of String, String)
+        For Each sKind As String In {"CHECKTEXTBOXSMALL", "NEWBUTTON", "NEWLABEL", "FULLABEL"}
+            oKinds(sKind) = b.AddControl("Kind " & sKind, "txtbox")
+            Db.Scalar("UPDATE emr_dynamic_page SET edc_controltype = @p1 WHERE edn_slno = @p0", CInt(oKinds(sKind)), sKind)
+        Next
         oList.Post("btnreloadobjects", "")
-        Assert.Equal({sFirst, "G " & sGroup, sChild, sLast}, oList.Design())
+        Assert.Equal({sFirst, "G " & sGroup, sChild, sLast}.Concat(oKinds.Values), oList.Design())
+        For Each oKind As KeyValuePair(Of String, String) In oKinds
+            Dim sDiv As String = DivOf(oList.Html, "id=""divLabel" & oKind.Value & """")
+            Assert.Matches("\sid=""" & oKind.Value & """", sDiv)
+            Assert.Contains(If(oKind.Key = "NEWBUTTON", "id=""btn_" & oKind.Value & """", ">Kind " & oKind.Key & "<"), sDiv)
+        Next
     End Sub
 
     <Fact>
@@ -148,6 +160,24 @@ Public Class DesignerJobsTests
         Dim sName As String = Browser.UniqueName("Edit")
         b.NewForm(sName)
         Dim sSlno As String = b.AddControl("Pt's pulse", "txtbox", "txtDefaultText", "72", "chkMandatory", "on")
+        Assert.Contains("id=""hdnEdcDesc"" value='Pt&#39;s pulse'", b.Html)
+        Assert.Contains(">Pt&#39;s pulse</div>", DivOf(b.Html, "id=""divLabel" & sSlno & """"))
+
+        ' The editor loads each element's own flags, not those of the element it showed before.
+        Dim sJump As String = b.AddControl("Jump", "subbox", "chkDispSntnse", "on")
+        Dim sPlainJump As String = b.AddControl("Plain jump", "subbox")
+        Db.Scalar("UPDATE emr_dynamic_page SET edc_controldata = '<T>' WHERE edn_slno = @p0", CInt(sPlainJump))
+        Dim sTextList As String = b.AddControl("Site", "txtddlist", "txtDefaultText", "note", "txtAltDefaultText", "|a|b", "chkMandatory", Nothing)
+        Dim sList As String = b.AddControl("Side", "ddlist", "txtDefaultText", "|l|r")
+        Db.Scalar("UPDATE emr_dynamic_page SET edc_controltype = 'DROPDOWNLISTS' WHERE edn_slno = @p0", CInt(sList))
+        For Each oPair As String() In {({sJump, sPlainJump, "chkDispSntnse"}), ({sSlno, sTextList, "chkMandatory"}), ({sSlno, sList, "chkMandatory"})}
+            b.Post("", "btnShowAddCntrl", "hdnEdnSlno", oPair(0))
+            Assert.Equal("on", b.Fields(oPair(2)))
+            b.Post("", "btnShowAddCntrl", "hdnEdnSlno", oPair(1))
+            Assert.False(b.Fields.ContainsKey(oPair(2)), oPair(1))
+        Next
+        Assert.Contains("ToolTipSet('txtDefaultText', 'seperate your options with  ""|"",  eg: ""|option1|option2|...""');", b.Html)
+
         b.OpenForm(sName)
         b.Post("", Regex.Match(b.Html, "<input[^>]*name=""([^""]+BtnEdit)""[^>]*data-ednslno=""" & sSlno & """").Groups(1).Value)
         Assert.Equal({"Pt's pulse", "txtbox", "72", "on"}, {b.Fields("txtControlLabel"), b.Fields("OptControlType"), b.Fields("txtDefaultText"), b.Fields("chkMandatory")})
@@ -227,6 +257,10 @@ Public Class DesignerJobsTests
         Assert.Equal("", b.Fields("txtPageLabel"))
         Assert.Equal("--Select--", b.Fields("hidPriorPage"))
         Assert.Matches("<select[^>]*name=""SelPriorPage""[^>]*>\s*<option[^>]*value=""--Select--""[\s\S]*>" & sName & "</option>", b.Html)
+
+        b.NewForm(Browser.UniqueName("Fresh next"))
+        b.AddControl("Tick", "checkbox")
+        Assert.DoesNotContain("id=""hdnEdcDesc""", b.Html)
     End Sub
 
 End Class

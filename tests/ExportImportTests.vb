@@ -96,7 +96,7 @@ Public Class ExportImportTests
         Assert.StartsWith("/DynamicFormTemplates/IMAGE_", sImage)
         Assert.Equal(PngBytes, WebImage(sImage))
         Assert.Equal({"Usual notes"}, Db.Column("SELECT tmc_desc FROM emr_item_template t JOIN emr_dynamic_page d ON t.tmc_type = 'EDNSLNO_' || d.edn_slno WHERE d.edn_type = @p0", CInt(sNew)))
-        Assert.Equal({"2|../EMR/EMRIPDynamicPageGeneration.aspx?PageType=" & sNew & "&Title=" & sName & "&Module=CR&PageAction=NurseAssessment&PageFor=OP&SingleUse=False"},
+        Assert.Equal({"2|../EMR/EMRIPDynamicPageGeneration.aspx?PageType=" & sNew & "&Title=" & sName.Replace(" ", "%20") & "&Module=CR&PageAction=NurseAssessment&PageFor=OP&SingleUse=False"},
                      Db.Column("SELECT nmain_menu || '|' || menuurl FROM web_menu WHERE menuname = @p0", sName))
     End Sub
 
@@ -123,19 +123,19 @@ Public Class ExportImportTests
 
     <Fact>
     Public Sub LoadModuleSubmenu_ListsSubMenusActionsAndForms()
-        Dim sOp As String = Browser.UniqueName("Module OP")
+        Dim sOp As String = Browser.UniqueName("Module OP &")
         Dim b As New Browser()
         b.NewForm(sOp)
         Dim oCare As Dictionary(Of String, String) = Answer(b.PageMethod("LoadModuleSubmenu", "{""_ModuleCode"":""CR"",""_MenuType"":""PM"",""_IpOpOr"":""O""}"))
         Assert.StartsWith("<option  selected='selected' value='1'>Care Desk Forms</option><option value='2'>Care Desk Assessments</option>", oCare("_StringMenu"))
         Assert.StartsWith("<option value='Consultation' style='display:none;'>", oCare("_StringAction"))
         Assert.StartsWith("<option selected='selected' value='--Select--'>--Select--</option>", oCare("_StringPageList"))
-        Assert.Contains(">" & sOp & "</option>", oCare("_StringPageList"))
+        Assert.Contains(">" & sOp.Replace("&", "&amp;") & "</option>", oCare("_StringPageList"))
 
         Dim oEmr As Dictionary(Of String, String) = Answer(b.PageMethod("LoadModuleSubmenu", "{""_ModuleCode"":""WE"",""_MenuType"":""PM"",""_IpOpOr"":""I""}"))
         Assert.Equal("<option  selected='selected' value='3'>EMR Forms</option>", oEmr("_StringMenu"))
         Assert.StartsWith("<option value='Consultation' selected='selected' style=''>", oEmr("_StringAction"))
-        Assert.DoesNotContain(">" & sOp & "</option>", oEmr("_StringPageList"))
+        Assert.DoesNotContain(">" & sOp.Replace("&", "&amp;") & "</option>", oEmr("_StringPageList"))
     End Sub
 
     <Fact>

@@ -89,7 +89,7 @@ Public Class FormStoreTests
         Dim sChild As String = Db.Scalar("SELECT edn_slno FROM emr_dynamic_page WHERE edn_type = @p0 AND edc_desc = 'C' AND edn_parentslno = @p1", CInt(sType), CInt(sGroup)) & ""
         Assert.Equal({"EDNSLNO_" & sChild & "|first", "EDNSLNO_" & sChild & "_1|second"},
                      Db.Column("SELECT tmc_type || '|' || tmc_desc FROM emr_item_template WHERE tmc_type LIKE @p0 ORDER BY tmc_slno", "EDNSLNO_" & sChild & "%"))
-        Assert.Equal({"NS|PM|../EMR/EMRIPDynamicPageGeneration.aspx?PageType=" & sType & "&Title=Imported store form&Module=NS&PageAction=Other&PageFor=IP&SingleUse=True&Maximise=Y"},
+        Assert.Equal({"NS|PM|../EMR/EMRIPDynamicPageGeneration.aspx?PageType=" & sType & "&Title=Imported%20store%20form&Module=NS&PageAction=Other&PageFor=IP&SingleUse=True&Maximise=Y"},
                      Db.Column("SELECT s.module_code || '|' || s.tree_id || '|' || m.menuurl FROM web_menu m JOIN web_submenu s USING (nmain_menu) WHERE m.menuurl LIKE @p0", "%PageType=" & sType & "&%"))
     End Sub
 

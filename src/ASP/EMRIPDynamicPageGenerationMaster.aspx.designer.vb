@@ -2459,11 +2459,11 @@ Namespace ASP
         Public Sub __DataBind__control150(ByVal sender As Object, ByVal e As System.EventArgs)
             Dim target As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
             Dim container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
-            target.SetDataBoundString(0, System.Convert.ToString(container.DataItem("EDN_SLNO"), System.Globalization.CultureInfo.CurrentCulture))
-            target.SetDataBoundString(1, System.Convert.ToString(container.DataItem("EDC_DESC"), System.Globalization.CultureInfo.CurrentCulture))
-            target.SetDataBoundString(2, System.Convert.ToString(container.DataItem("TypeDesc"), System.Globalization.CultureInfo.CurrentCulture))
-            target.SetDataBoundString(3, System.Convert.ToString(container.DataItem("EDC_DESC"), System.Globalization.CultureInfo.CurrentCulture))
-            target.SetDataBoundString(4, System.Convert.ToString(container.DataItem("TypeDesc"), System.Globalization.CultureInfo.CurrentCulture))
+            target.SetDataBoundString(0, System.Web.HttpUtility.HtmlEncode(System.Convert.ToString(container.DataItem("EDN_SLNO"), System.Globalization.CultureInfo.CurrentCulture)))
+            target.SetDataBoundString(1, System.Web.HttpUtility.HtmlEncode(System.Convert.ToString(container.DataItem("EDC_DESC"), System.Globalization.CultureInfo.CurrentCulture)))
+            target.SetDataBoundString(2, System.Web.HttpUtility.HtmlEncode(System.Convert.ToString(container.DataItem("TypeDesc"), System.Globalization.CultureInfo.CurrentCulture)))
+            target.SetDataBoundString(3, System.Web.HttpUtility.HtmlEncode(System.Convert.ToString(container.DataItem("EDC_DESC"), System.Globalization.CultureInfo.CurrentCulture)))
+            target.SetDataBoundString(4, System.Web.HttpUtility.HtmlEncode(System.Convert.ToString(container.DataItem("TypeDesc"), System.Globalization.CultureInfo.CurrentCulture)))
         End Sub
 
         <DebuggerNonUserCode()>

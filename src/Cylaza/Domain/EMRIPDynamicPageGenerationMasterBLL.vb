@@ -303,7 +303,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                                                  Dim sKind As String = If(oStart.EmcPageSetType, sFormType)
                                                  Dim sIPOP As String = If(sKind = "I", "IP", If(sKind = "R", "OR", "OP"))
                                                  Dim oMenu As New EMRIPDynamicPageGenerationMasterDto With {.NSubMenuName = oStart.EdcRepKey, .NMainMenu = sSubMenuId}
-                                                 oMenu.CMenuURL = If(sModuleCode.Trim = "WP", "", "../") & "EMR/EMRIPDynamicPageGeneration.aspx?PageType=" & nType & "&Title=" & oStart.EdcRepKey &
+                                                 oMenu.CMenuURL = If(sModuleCode.Trim = "WP", "", "../") & "EMR/EMRIPDynamicPageGeneration.aspx?PageType=" & nType & "&Title=" & Uri.EscapeDataString(oStart.EdcRepKey) &
                                                                   "&Module=" & sModuleCode & "&PageAction=" & sPageAction.Trim & "&PageFor=" & sIPOP & "&SingleUse=" & sSingleUse
                                                  If sMaximize = "Y" Then oMenu.CMenuURL &= "&Maximise=Y"
                                                  AddMenuItem(db, oMenu, sIPOP, bNewGroup, sModuleCode, sMenuType)
