@@ -713,7 +713,8 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                             Case "PRIORFORMCONTROL"
 
                                 Dim priorControls As DataRow
-                                priorControls = _dttempTree.Select("EDN_SLNO='" & _DtTree.Rows(i).Item("EDC_CONTROLDATA") & "'").FirstOrDefault
+                                ' A form without a prior form has an empty tree with no columns to select from.
+                                If _dttempTree.Columns.Contains("EDN_SLNO") Then priorControls = _dttempTree.Select("EDN_SLNO='" & _DtTree.Rows(i).Item("EDC_CONTROLDATA") & "'").FirstOrDefault
 
                                 NewGenControl = New HtmlGenericControl("div")
                                 NewGenControl.id = _DtTree.Rows(i).Item("EDN_SLNO")

@@ -152,6 +152,12 @@ Public Class DesignerJobsTests
         Dim sChild As String = b.AddControl("Child", "txtbox", "hdnParentID", sGroup)
         Assert.Equal(CInt(sGroup), Db.Scalar("SELECT edn_parentslno FROM emr_dynamic_page WHERE edn_slno = @p0", CInt(sChild)))
         Assert.Equal({"G " & sGroup, sChild}, b.Design().Skip(b.Design().Count - 2))
+
+        Dim oNoPrior As New Browser()
+        oNoPrior.NewForm(Browser.UniqueName("No prior"))
+        Dim sAlone As String = oNoPrior.AddControl("Alone", "txtbox")
+        Dim sPriorless As String = oNoPrior.AddControl("Prior", "priorformcontrol")
+        Assert.Equal({sAlone, sPriorless}, oNoPrior.Design())
     End Sub
 
     <Fact>
