@@ -452,13 +452,13 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
                 If IsExportTemplates = True Then
 
-                    Dim rowsrfd() As DataRow = dtdoc.[Select]()
-                    For Each Item As DataRow In rowsrfd
-                        Dim tempready As [Object]
-                        tempready = Item("EDC_CONTROLTYPE") & ""
-                        If (tempready = "TEXTAREA" OrElse tempready = "DROPDOWNFREETEXT" OrElse tempready = "CHECKTEXTBOX") Then
+                    Dim rows() As DataRow = dtdoc.[Select]()
+                    For Each Item As DataRow In rows
+                        Dim controlType As [Object]
+                        controlType = Item("EDC_CONTROLTYPE") & ""
+                        If (controlType = "TEXTAREA" OrElse controlType = "DROPDOWNFREETEXT" OrElse controlType = "CHECKTEXTBOX") Then
                             strCtrlSlnos = strCtrlSlnos & "'" & "EDNSLNO_" & Item("EDN_SLNO") & "',"
-                        ElseIf tempready = "DBLTEXTAREA" Then
+                        ElseIf controlType = "DBLTEXTAREA" Then
                             strCtrlSlnos = strCtrlSlnos & "'" & "EDNSLNO_" & Item("EDN_SLNO") & "'" & "," & "'" & "EDNSLNO_" & Item("EDN_SLNO") & "_1" & "',"
                         End If
                     Next

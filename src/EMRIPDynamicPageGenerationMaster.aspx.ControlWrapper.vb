@@ -40,18 +40,15 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
             'ToolTipSpan is used to show Text in Tool Tip
             Dim ToolTipSpanPlus As New HtmlGenericControl("span")
-            Dim ToolTipSpanDown As New HtmlGenericControl("span")
-            Dim ToolTipSpanPen As New HtmlGenericControl("span")
             Dim ToolTipSpanUp As New HtmlGenericControl("span")
+            Dim ToolTipSpanPen As New HtmlGenericControl("span")
+            Dim ToolTipSpanDown As New HtmlGenericControl("span")
             Dim ToolTipSpanMinus As New HtmlGenericControl("span")
 
             ToolTipSpanPlus.InnerHtml = "Insert Before"
-            ' The span names are crossed: ToolTipSpanDown holds "Move Up" and goes into
-            ' ToolTipUpLI further down, so each list item still gets matching text. Keep text and
-            ' target together if these are renamed.
-            ToolTipSpanDown.InnerHtml = "Move Up"
+            ToolTipSpanUp.InnerHtml = "Move Up"
             ToolTipSpanPen.InnerHtml = "Settings"
-            ToolTipSpanUp.InnerHtml = "Move Down"
+            ToolTipSpanDown.InnerHtml = "Move Down"
             ToolTipSpanMinus.InnerHtml = "Insert After"
 
             CtrlNamediv.Attributes.Add("class", "LeftDiv")
@@ -102,9 +99,9 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
 
             ToolTipSpanPlus.Attributes.Add("class", "TextHide")
-            ToolTipSpanDown.Attributes.Add("class", "TextHide")
-            ToolTipSpanPen.Attributes.Add("class", "TextHide")
             ToolTipSpanUp.Attributes.Add("class", "TextHide")
+            ToolTipSpanPen.Attributes.Add("class", "TextHide")
+            ToolTipSpanDown.Attributes.Add("class", "TextHide")
             ToolTipSpanMinus.Attributes.Add("class", "TextHide")
 
             ToolTipPlusLI.Attributes.Add("class", "ToolTipLi")
@@ -587,8 +584,8 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
             End Select
 
             ' Spans are added after the icons, so in each list item the text follows its icon.
-            ToolTipUpLI.Controls.Add(ToolTipSpanDown)
-            ToolTipDownLI.Controls.Add(ToolTipSpanUp)
+            ToolTipUpLI.Controls.Add(ToolTipSpanUp)
+            ToolTipDownLI.Controls.Add(ToolTipSpanDown)
             ToolTipPenLI.Controls.Add(ToolTipSpanPen)
             ToolTipPlusLI.Controls.Add(ToolTipSpanPlus)
             ToolTipMinusLI.Controls.Add(ToolTipSpanMinus)

@@ -25,7 +25,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
             Dim _EMRIPDynamicPageGenerationMasterBLL As New EMRIPDynamicPageGenerationMasterBLL
 
             Dim NewDivcontrol As New HtmlGenericControl("div")
-            Dim _contrlDesc As String = ""
+            Dim _pageStyles As String = ""
             Dim _ControlScript As String = ""
             If String.IsNullOrEmpty(_PgType) Then
                 Return False
@@ -72,7 +72,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                                 End If
                             End If
 
-                            _contrlDesc = _contrlDesc & _Temp & " " & vbCrLf
+                            _pageStyles = _pageStyles & _Temp & " " & vbCrLf
                         Else
                             txtCommonStyles.Value = ""
                         End If
@@ -212,7 +212,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                                                         _l = _l.Remove(_l.Trim.Length - 1, 1)
                                                     End If
                                                 End If
-                                                _contrlDesc = _contrlDesc & "#divLabel" & _DtTree.Rows(i).Item("EDN_SLNO") & " " & _l & vbCrLf
+                                                _pageStyles = _pageStyles & "#divLabel" & _DtTree.Rows(i).Item("EDN_SLNO") & " " & _l & vbCrLf
                                             End If
                                         End If
                                     Next
@@ -226,7 +226,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                                                     _l = _l.Remove(_l.Trim.Length - 1, 1)
                                                 End If
                                             End If
-                                            _contrlDesc = _contrlDesc & "#divfor_" & _DtTree.Rows(i).Item("EDN_SLNO") & " " & _l & vbCrLf
+                                            _pageStyles = _pageStyles & "#divfor_" & _DtTree.Rows(i).Item("EDN_SLNO") & " " & _l & vbCrLf
                                         End If
                                     Next
                                 End If
@@ -558,7 +558,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                                                 _l = _l.Remove(_l.Trim.Length - 1, 1)
                                             End If
                                         End If
-                                        _contrlDesc = _contrlDesc & "#divfor_" & _DtTree.Rows(i).Item("EDN_SLNO") & " " & _l & vbCrLf
+                                        _pageStyles = _pageStyles & "#divfor_" & _DtTree.Rows(i).Item("EDN_SLNO") & " " & _l & vbCrLf
                                     End If
                                 Next
                                 If _level <= Convert.ToInt32(_DtTree.Rows(i).Item("Level")) And Not IsDBNull(_DtTree.Rows(i).Item("EDC_CONTROLTYPE")) Then
@@ -776,7 +776,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                                             _l = _l.Remove(_l.Trim.Length - 1, 1)
                                         End If
                                     End If
-                                    _contrlDesc = _contrlDesc & "#divLabel" & NewGenControl.id & " " & _l & vbCrLf
+                                    _pageStyles = _pageStyles & "#divLabel" & NewGenControl.id & " " & _l & vbCrLf
                                 End If
                             Next
                         End If
@@ -877,7 +877,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
                 plsHolderControlDesign.Controls.Add(_stackForGroupDivHierarchy.Pop)
 
-                stlCustom.InnerHtml = _contrlDesc
+                stlCustom.InnerHtml = _pageStyles
 
 
                 Return True

@@ -24,7 +24,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
         Dim dto As EMRIPDynamicPageGenerationMasterDto
         _lstEMR = New List(Of EMRIPDynamicPageGenerationMasterDto)
         Dim _xmlNode As XmlNode
-        Dim _pageExported As Long
+        Dim _importedPageType As Long
 
         Dim _ExportImages As Boolean = False
         Dim _ExportTemplates As Boolean = False
@@ -116,14 +116,14 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                 Next
             End If
 
-            _pageExported = _emrIPDGM.ImportForm(_formType, _lstEMR, IsNewMenuGroup, SubMenuId, _lstemrtemplateDto, _ModuleName, _PageAction, _SingleUse, _MaximizeOnLoad, _MenuType)
+            _importedPageType = _emrIPDGM.ImportForm(_formType, _lstEMR, IsNewMenuGroup, SubMenuId, _lstemrtemplateDto, _ModuleName, _PageAction, _SingleUse, _MaximizeOnLoad, _MenuType)
 
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name() & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
-            _pageExported = 0
+            _importedPageType = 0
         End Try
 
-        Return _pageExported
+        Return _importedPageType
     End Function
     Private Function GetImageDataAsBase64(ByVal sFile As String) As String
         Try
@@ -152,16 +152,16 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
             Dim _file As String = New StreamReader(fileupXML.PostedFile.InputStream).ReadToEnd()
 
             Dim OptionMenuType As String = "PM"
-            Dim strMenuType As String = "PM"
+            Dim strPageSetType As String = "PM"
 
             If rdoSetToSub.Checked = True Then
                 IsNewGroup = False
                 If rdoIp.Checked Then
-                    strMenuType = "I"
+                    strPageSetType = "I"
                 ElseIf rdoOp.Checked Then
-                    strMenuType = "O"
+                    strPageSetType = "O"
                 Else
-                    strMenuType = "R"
+                    strPageSetType = "R"
                     OptionMenuType = "MM"
                 End If
 
@@ -175,17 +175,17 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                 IsNewGroup = True
                 _SubmenuId = ""
                 If rdoIp.Checked Then
-                    strMenuType = "I"
+                    strPageSetType = "I"
                 ElseIf rdoOp.Checked Then
-                    strMenuType = "O"
+                    strPageSetType = "O"
                 Else
-                    strMenuType = "R"
+                    strPageSetType = "R"
                     OptionMenuType = "MM"
                 End If
             End If
 
 
-            Dim PageSubmenuType As String = "N"
+            Dim MaximizeOnLoad As String = "N"
             Dim _pagelabel As String = txtXMLPageName.Value
             Dim _module As String
             If rdoOp.Checked Then
@@ -205,27 +205,27 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
             Else
                 SingleUse = "False"
             End If
-            If chkMaximisePage.Checked Then PageSubmenuType = "Y"
+            If chkMaximisePage.Checked Then MaximizeOnLoad = "Y"
 
             Dim priorPage As String = ""
             If hidPriorPage.Value.Trim <> "--Select--" Then
                 priorPage = hidPriorPage.Value
             End If
 
-            _page = ImportFormFromXml(_file, IsNewGroup, _SubmenuId, _pagelabel, _module, PageSubAction, SingleUse, PageSubmenuType, OptionMenuType, strMenuType, priorPage)
+            _page = ImportFormFromXml(_file, IsNewGroup, _SubmenuId, _pagelabel, _module, PageSubAction, SingleUse, MaximizeOnLoad, OptionMenuType, strPageSetType, priorPage)
             If _page > 0 Then
 
 
                 _genFun.RunScript(Me, "ShowError('Info','Form imported successfully');", True)
 
                 Dim _dtMasterPageList As New DataTable
-                If strMenuType = "I" Then
+                If strPageSetType = "I" Then
                     _dtMasterPageList = _emrDyForm.GetMasterPageList("", True, False)
                     _dtMasterPageList.Columns.Add("IPOP")
                     For ipop As Integer = 0 To _dtMasterPageList.Rows.Count - 1
                         _dtMasterPageList.Rows(ipop).Item("IPOP") = "I"
                     Next
-                ElseIf strMenuType = "O" Then
+                ElseIf strPageSetType = "O" Then
                     _dtMasterPageList = _emrDyForm.GetMasterPageList("", False, False)
                     _dtMasterPageList.Columns.Add("IPOP")
                     For ipop As Integer = 0 To _dtMasterPageList.Rows.Count - 1
@@ -270,7 +270,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
     End Sub
     <WebMethod()> Public Shared Function FetchJavaScriptForEdit(ByVal _EdSlno As String) As Dictionary(Of String, String)
 
-        Dim _dbFetchFunction As New GenFunction
+        Dim _genFun As New GenFunction
         Dim _ScriptDict As New Dictionary(Of String, String)
         Dim _StringScript As String = ""
 
@@ -286,7 +286,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
             End If
             Return _ScriptDict
         Catch ex As Exception
-            _dbFetchFunction.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name() & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name() & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
             _ScriptDict.Add("Flag", "0")
             Return _ScriptDict
         Finally
@@ -295,7 +295,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
     End Function
     <WebMethod()> Public Shared Function SaveScriptDataForEdSlno(ByVal _EdSlno As String, ByVal _ScriptData As String) As Dictionary(Of String, String)
 
-        Dim _dbFetchFunction As New GenFunction
+        Dim _genFun As New GenFunction
         Dim _ScriptDict As New Dictionary(Of String, String)
         Dim _StringScript As String = ""
 
@@ -313,7 +313,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
             End If
             Return _ScriptDict
         Catch ex As Exception
-            _dbFetchFunction.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name() & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name() & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
             _ScriptDict.Add("Flag", "0")
             Return _ScriptDict
         Finally
@@ -322,7 +322,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
     End Function
     <WebMethod()> Public Shared Function SavePageCommonScript(ByVal PageType As String, ByVal CommonScript As String) As Dictionary(Of String, String)
 
-        Dim _dbFetchFunction As New GenFunction
+        Dim _genFun As New GenFunction
         Dim _ScriptDict As New Dictionary(Of String, String)
         Try
             Dim _EmrIp As New EMRIPDynamicPageGenerationMasterBLL
@@ -338,7 +338,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
             End If
             Return _ScriptDict
         Catch ex As Exception
-            _dbFetchFunction.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name() & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name() & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
             _ScriptDict.Add("Flag", "0")
             Return _ScriptDict
         Finally

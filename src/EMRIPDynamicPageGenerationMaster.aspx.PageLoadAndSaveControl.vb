@@ -51,14 +51,14 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
         Try
 
 
-            Dim ControlManipulators As [String]() = {"TEXTAREA", "TEXTAREASMALL", "DBLTEXTAREA", "TEXTDROPDOWN", "TEXTBOX", "CHECKTEXTBOX", "CHECKTEXTBOXSMALL"}
+            Dim LinkableControlTypes As [String]() = {"TEXTAREA", "TEXTAREASMALL", "DBLTEXTAREA", "TEXTDROPDOWN", "TEXTBOX", "CHECKTEXTBOX", "CHECKTEXTBOXSMALL"}
             Dim EMRIPDynamicPageGenerationMasterBLL As New EMRIPDynamicPageGenerationMasterBLL()
             Dim dtAllControls As New DataTable()
             dtAllControls = EMRIPDynamicPageGenerationMasterBLL.GenerateTreeForType(PageType)
             ' Only free-text style controls can be listed for data linking. CopyToDataTable throws
             ' on an empty result, so a page with none of these types binds an empty copy of the
             ' table instead.
-            Dim oFiltered = From r As DataRow In dtAllControls.AsEnumerable() Where ControlManipulators.Contains(r("EDC_CONTROLTYPE").ToString) Select r
+            Dim oFiltered = From r As DataRow In dtAllControls.AsEnumerable() Where LinkableControlTypes.Contains(r("EDC_CONTROLTYPE").ToString) Select r
             Dim dtFiltered As DataTable = If(oFiltered.Any(), oFiltered.CopyToDataTable(), dtAllControls.Clone())
             dtFiltered.Columns.Add("TypeDesc")
             ' TypeDesc holds the label shown in the linking list for each stored control type.
