@@ -256,10 +256,6 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
         Dim _genFun As New GenFunction
 
         Dim Bytes As Byte() = Convert.FromBase64String(data)
-        Dim ms As MemoryStream
-
-        ms = New MemoryStream(Bytes, 0, Bytes.Length)
-        ms.Write(Bytes, 0, Bytes.Length)
 
         Dim attachStatus As New Dictionary(Of String, String)
         Dim filesONFTP As String = ""
@@ -267,12 +263,9 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
         Try
 
             Dim setBll As New SettingsBLL
-            Dim CashDto As New EclaimResubmissionDto
 
             ''Get FTP path to save attached files
-            Dim CashBll As New EClaimBLL
-            Dim SetDto As New HospitalSettingsDto
-            SetDto = setBll.GetHospitalSettings()
+            Dim SetDto As HospitalSettingsDto = setBll.GetHospitalSettings()
 
             Dim FnameWithoutExtension As String
             filename = Path.GetFileName(filename)
@@ -315,11 +308,6 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
             attachStatus.Add("Flag", "Failure")
             Return attachStatus
-        Finally
-
-            ms.Flush()
-            ms.Dispose()
-
         End Try
     End Function
     Private Shared Function UploadFile(ByVal SourceFile As Byte(), ByVal FtpFileName As String, ByVal ftpUserName As String, ByVal ftpPassword As String, Optional ByVal ftppath As String = "", Optional ByVal filefolder As String = "", Optional ByVal filename As String = "") As Boolean
@@ -346,8 +334,6 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
             Return True
 
         Catch ex As WebException
-            Dim ftpResp As FtpWebResponse = DirectCast(ex.Response, FtpWebResponse)
-
             Dim _genFun As New GenFunction
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
 
@@ -397,7 +383,6 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
         Dim blnIsExportImages As Boolean = True
         Dim blnIsExportTemplates As Boolean = True
-        Dim _genFun As New GenFunction
         If Len(hdnPageType.Value) > 0 Then
 
             If ckhexpimg.Checked Then
@@ -433,13 +418,11 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
     End Sub
     Private Function ExportFormAsXml(FormId As String, IsExportImages As Boolean, IsExportTemplates As Boolean) As String
         Dim _bllGenerator As New EMRIPDynamicPageGenerationMasterBLL
-        Dim dtdoc As New DataTable
-        Dim _genFun As New GenFunction
+        Dim dtdoc As DataTable
         Dim doc As New XmlDocument
-        Dim _hcasetting As New HospitalSettingsDto
+        Dim _hcasetting As HospitalSettingsDto
         Dim _bllsetting As New SettingsBLL
         Dim _bllEMRItem As New EMRItemBLL
-        Dim retValue As String
         Dim oNode As XmlNode
         Dim strCtrlSlnos As String = ""
         Dim dtTemplates As New DataTable
@@ -452,9 +435,9 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
                 If IsExportTemplates = True Then
 
-                    Dim rows() As DataRow = dtdoc.[Select]()
+                    Dim rows() As DataRow = dtdoc.Select()
                     For Each Item As DataRow In rows
-                        Dim controlType As [Object]
+                        Dim controlType As Object
                         controlType = Item("EDC_CONTROLTYPE") & ""
                         If (controlType = "TEXTAREA" OrElse controlType = "DROPDOWNFREETEXT" OrElse controlType = "CHECKTEXTBOX") Then
                             strCtrlSlnos = strCtrlSlnos & "'" & "EDNSLNO_" & Item("EDN_SLNO") & "',"
@@ -498,7 +481,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                 doc.SelectNodes("/SysatroDynamicForm")(0).AppendChild(oNode)
 
                 Dim childOnode As XmlNode
-                For Each item As DataRow In dtdoc.[Select]()
+                For Each item As DataRow In dtdoc.Select()
                     childOnode = doc.CreateElement("Control")
                     oNode = doc.CreateElement("SerialNo")
                     oNode.InnerText = item("EDN_SLNO") & ""
@@ -573,9 +556,8 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
             Dim sw2 As New StringWriter
             Dim writer2 As New XmlTextWriter(sw2)
             doc.WriteTo(writer2)
-            retValue = sw2.ToString()
 
-            Return retValue
+            Return sw2.ToString()
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
             Return ""

@@ -20,7 +20,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
         ' Loading saved values is not an edit, so the change flag goes back to "0" before the
         ' fields are filled.
         hidMadeChanges.Value = "0"
-        Dim _EMRIPDynPageLayOut As EMRIPDynamicPageGenerationMasterDTO = New EMRIPDynamicPageGenerationMasterDTO()
+        Dim _EMRIPDynPageLayOut As EMRIPDynamicPageGenerationMasterDto = New EMRIPDynamicPageGenerationMasterDto()
         Dim _EMRIPDynPageGenBLL As EMRIPDynamicPageGenerationMasterBLL = New EMRIPDynamicPageGenerationMasterBLL()
         _EMRIPDynPageLayOut.EdnType = hdnPageType.Value
         _EMRIPDynPageLayOut.EdnSlno = hdnEdnSlno.Value
@@ -221,8 +221,8 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                 ' (Default Options) and "note" in txtAltDefaultText (Default Text). The value
                 ' needs at least one ">", or index 1 does not exist and this line throws
                 ' IndexOutOfRangeException.
-                txtDefaultText.Value = _EMRIPDynPageLayOut.EdcControlData.ToString().Split(">"c)(1)
-                txtAltDefaultText.Value = _EMRIPDynPageLayOut.EdcControlData.ToString().Split(">"c)(0)
+                txtDefaultText.Value = _EMRIPDynPageLayOut.EdcControlData.Split(">"c)(1)
+                txtAltDefaultText.Value = _EMRIPDynPageLayOut.EdcControlData.Split(">"c)(0)
                 _genFun.RunScript(Me, "$('.trMandatory').hide();", False)
                 _genFun.RunScript(Me, "$('#div_DefaultLabel').show();", False)
                 _genFun.RunScript(Me, "$('#div_AltDefaultLabel').show();", False)
@@ -240,8 +240,8 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                 ' TEXTDROPDOWN uses the same "text>options" layout as DROPDOWNFREETEXT, but keeps
                 ' the halves in order: "note>|a|b" gives txtDefaultText "note" and
                 ' txtAltDefaultText "|a|b". With no ">" in the data, index 1 throws.
-                txtDefaultText.Value = _EMRIPDynPageLayOut.EdcControlData.ToString().Split(">"c)(0)
-                txtAltDefaultText.Value = _EMRIPDynPageLayOut.EdcControlData.ToString().Split(">"c)(1)
+                txtDefaultText.Value = _EMRIPDynPageLayOut.EdcControlData.Split(">"c)(0)
+                txtAltDefaultText.Value = _EMRIPDynPageLayOut.EdcControlData.Split(">"c)(1)
                 chkMandatory.Checked = (_EMRIPDynPageLayOut.EdcMandatory = "Y")
                 _genFun.RunScript(Me, "$('.trMandatory').show();", False)
                 _genFun.RunScript(Me, "$('#div_DefaultLabel').show();", False)
@@ -315,10 +315,9 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                 ' JUMPCHECKBOX data is "<default>|<expand>", for example "<T>|<EX>". An empty
                 ' value still splits into one empty element, so it lands in the single-segment
                 ' branch and reads as "F".
-                Dim _SplitedArray As String() = _EMRIPDynPageLayOut.EdcControlData.ToString().Split("|"c)
-                Dim _ArrayCount As Integer = _SplitedArray.Length()
+                Dim _SplitedArray As String() = _EMRIPDynPageLayOut.EdcControlData.Split("|"c)
 
-                If _ArrayCount > 1 Then
+                If _SplitedArray.Length > 1 Then
                     If _SplitedArray(0) = "<T>" Then
                         OptDefaultValue.Value = "T"
                     Else
@@ -390,7 +389,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                 _genFun.RunScript(Me, "$('#chkDispSntnse').show();", False)
                 ' NEWDIV has no default text. Its whole control data is the expand flag, and only
                 ' an exact "<EX>" ticks the box.
-                If _EMRIPDynPageLayOut.EdcControlData.ToString() = "<EX>" Then
+                If _EMRIPDynPageLayOut.EdcControlData = "<EX>" Then
                     chkDispSntnse.Checked = True
                 Else
                     chkDispSntnse.Checked = False

@@ -20,7 +20,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
             Dim ctrlTab As New HtmlTable
             Dim ctrlTR As New HtmlTableRow
-            Dim ctrlTD As New HtmlTableCell
+            Dim ctrlTD As HtmlTableCell
 
 
             Dim CtrlNamediv As New HtmlGenericControl("div")

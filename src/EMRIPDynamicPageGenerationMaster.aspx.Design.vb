@@ -18,8 +18,6 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
             End If
 
             Dim _DtTree As New DataTable
-            Dim _NewDtTree As New DataTable
-            Dim _dtoControlinfo As New EMRIPDynamicPageGenerationDto
             Dim _stackForGroupDivHierarchy As New Stack
             Dim _level As Integer = 1
             Dim _EMRIPDynamicPageGenerationMasterBLL As New EMRIPDynamicPageGenerationMasterBLL
@@ -85,15 +83,13 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
 
 
-                        Dim _Styles() As String = (_DtTree.Rows(i).Item("EDC_CONTROLSTYLE") & "").ToString.Split("|")
-                        Dim _delimitter As String = ""
+                        Dim _Styles() As String = (_DtTree.Rows(i).Item("EDC_CONTROLSTYLE") & "").Split("|")
 
                         Select Case _DtTree.Rows(i)("EDC_CONTROLTYPE")
 
                             Case "TEXTAREA"
 
                                 NewGenControl = New HtmlTextArea
-                                Dim _newGenTextArea As New HtmlTextArea
                                 NewGenControl.ID = _DtTree.Rows(i).Item("EDN_SLNO")
                                 NewGenControl.Attributes.Add("runat", "server")
 
@@ -113,7 +109,6 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                             Case "TEXTAREASMALL"
 
                                 NewGenControl = New HtmlTextArea
-                                Dim _newGenTextArea As New HtmlTextArea
                                 NewGenControl.ID = _DtTree.Rows(i).Item("EDN_SLNO")
                                 NewGenControl.Attributes.Add("runat", "server")
 
@@ -139,8 +134,8 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
                                 Dim _DdlValue() As String = _DtTree.Rows(i).Item("EDC_CONTROLDATA").ToString.Split(">")
 
-                                _LabelControl.Value = _DdlValue(1).ToString
-                                NewGenControl.Value = _DdlValue(0).ToString
+                                _LabelControl.Value = _DdlValue(1)
+                                NewGenControl.Value = _DdlValue(0)
 
 
                                 If IsDBNull(_DtTree.Rows(i).Item("EDN_PARENTSLNO")) = False Then
@@ -149,10 +144,6 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
                             Case "JUMPCHECKBOX"
 
-
-                                Dim _temp As New HtmlInputCheckBox
-
-                                _temp.Checked = True
 
 
                                 NewGenControl = New HtmlInputCheckBox
@@ -201,9 +192,9 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                                 ' Script Push
                                 '<<divid | ddlid ? idOfIputControl | arrangeShow>>
 
-                                Dim colids() As String = (_DtTree.Rows(i)("EDC_CONTROLSTYLE") & "").ToString.Split("?")
+                                Dim colids() As String = (_DtTree.Rows(i)("EDC_CONTROLSTYLE") & "").Split("?")
                                 If colids.Length > 1 Then
-                                    Dim FirstPart() As String = colids(0).ToString.Split("|")
+                                    Dim FirstPart() As String = colids(0).Split("|")
                                     For Each _l As String In FirstPart
                                         If _l.Trim.Length > 0 Then
                                             If _l.Trim <> "/*Style For Subbox Division */" Then
@@ -218,7 +209,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                                     Next
                                 End If
                                 If colids.Length > 1 Then
-                                    Dim SecondPArt() As String = colids(1).ToString.Split("|")
+                                    Dim SecondPArt() As String = colids(1).Split("|")
                                     For Each _l As String In SecondPArt
                                         If _l.Trim.Length > 0 Then
                                             If _l.Trim.Length > 0 Then
@@ -235,7 +226,6 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                                     Continue For
                                 End If
 
-                                _delimitter = 1
 
 
                             Case "BUTTONCHECKBOX"
@@ -278,10 +268,6 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
                             Case "DROPDOWN"
 
-                                Dim _DdlForSelectedValues As New DropDownList
-
-                                _DdlForSelectedValues.SelectedValue = ""
-
 
                                 NewGenControl = New DropDownList
 
@@ -311,10 +297,6 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                                 End If
 
                             Case "DROPDOWNLISTS"
-
-                                Dim _DdlForSelectedValues As New DropDownList
-
-                                _DdlForSelectedValues.SelectedValue = ""
 
 
                                 NewGenControl = New DropDownList
@@ -362,7 +344,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
                                 Dim _DdlValue() As String = _DtTree.Rows(i).Item("EDC_CONTROLDATA").ToString.Split(">")
 
-                                _LabelControl.Value = _DdlValue(0).ToString
+                                _LabelControl.Value = _DdlValue(0)
 
 
                                 NewGenControl.DataTextField = "text"
@@ -371,7 +353,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                                 _Datasource = New DataTable
                                 _Datasource.Columns.Add("text")
                                 _Datasource.Columns.Add("value")
-                                Dim _ListValue() As String = _DdlValue(1).ToString.Split("|")
+                                Dim _ListValue() As String = _DdlValue(1).Split("|")
                                 For Each _str As String In _ListValue
                                     _newRow = _Datasource.NewRow
                                     _newRow.Item("text") = _str
@@ -399,7 +381,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
                                 Dim _DdlValue() As String = _DtTree.Rows(i).Item("EDC_CONTROLDATA").ToString.Split(">")
 
-                                _LabelControl.Text = _DdlValue(0).ToString
+                                _LabelControl.Text = _DdlValue(0)
 
 
                                 NewGenControl.DataTextField = "text"
@@ -408,7 +390,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                                 _Datasource = New DataTable
                                 _Datasource.Columns.Add("text")
                                 _Datasource.Columns.Add("value")
-                                Dim _ListValue() As String = _DdlValue(1).ToString.Split("|")
+                                Dim _ListValue() As String = _DdlValue(1).Split("|")
                                 For Each _str As String In _ListValue
                                     _newRow = _Datasource.NewRow
                                     _newRow.Item("text") = _str
@@ -565,7 +547,6 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                                     _level = Convert.ToInt32(_DtTree.Rows(i).Item("Level"))
                                     Continue For
                                 End If
-                                _delimitter = 1
 
                                 If _DtTree.Rows(i).Item("EDC_MANDATORY") = "Y" Then
                                     NewDivcontrol.Attributes.Add("class", "Mandatory")
@@ -822,7 +803,6 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                                 NewDivcontrol.Controls.Add(_Dv)
 
                                 _stackForGroupDivHierarchy.Push(NewDivcontrol)
-                                NewDivcontrol = New HtmlGenericControl
                                 NewDivcontrol = CreateNewDiv(_DtTree.Rows(i - 1).Item("EDC_DESC"), _DtTree.Rows(i - 1).Item("EDN_SLNO"), _sep, False)
                             End If
 
@@ -847,7 +827,6 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                             If _DtTree.Rows(i)("EDC_CONTROLTYPE") <> "NEWDIV" And _DtTree.Rows(i)("EDC_CONTROLTYPE") <> "JUMPCHECKBOX" Then
                                 _requiredDiv = _stackForGroupDivHierarchy.Pop
                                 _requiredDiv.Controls.Add(AddLabelForControl(_DtTree.Rows(i).Item("EDC_DESC"), NewGenControl, _DtTree.Rows(i).Item("EDC_CONTROLTYPE"), _LabelControl))
-                                NewDivcontrol = New HtmlGenericControl
                                 NewDivcontrol = _requiredDiv
                                 _level = Convert.ToInt32(_DtTree.Rows(i).Item("Level"))
                             End If

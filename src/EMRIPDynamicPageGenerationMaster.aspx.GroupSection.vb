@@ -66,8 +66,6 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
             Dim newTooTipdiv As New HtmlControls.HtmlGenericControl("div")
             newTooTipdiv.Attributes.Add("class", "divToolTip")
-            Dim newList As New HtmlControls.HtmlGenericControl("ul")
-
             Dim NewUlContainer As New HtmlControls.HtmlGenericControl("ul")
             Dim newLiInsB As New HtmlControls.HtmlGenericControl("li")
             Dim newLiMoveUp As New HtmlControls.HtmlGenericControl("li")

@@ -18,7 +18,6 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                                Optional ByVal _MaximizeOnLoad As String = "", Optional ByVal _MenuType As String = "PM",
                                Optional ByVal OPIP As String = "", Optional ByVal _PriorPage As String = "") As Long
         Dim _emrIPDGM As New EMRIPDynamicPageGenerationMasterBLL
-        Dim _dtEMR As New DataTable
         Dim _lstEMR As List(Of EMRIPDynamicPageGenerationMasterDto)
         Dim _xmlDoc As New XmlDocument
         Dim dto As EMRIPDynamicPageGenerationMasterDto
@@ -30,7 +29,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
         Dim _ExportTemplates As Boolean = False
 
         Dim _settingsBll As New SettingsBLL
-        Dim dtoHospObj As New HospitalSettingsDto
+        Dim dtoHospObj As HospitalSettingsDto
         Dim _lstemrtemplateDto As New List(Of EMRItemTemplateDto)
 
         Try
@@ -49,8 +48,8 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
             If Not String.IsNullOrEmpty(CustomFormName) Then _formName = CustomFormName
 
             Dim _formType As String = _xmlDoc.SelectSingleNode("/SysatroDynamicForm/FormType").InnerText
-            _ExportImages = IIf(_xmlDoc.SelectSingleNode("/SysatroDynamicForm/ExportImages").InnerText = "True", True, False)
-            _ExportTemplates = IIf(_xmlDoc.SelectSingleNode("/SysatroDynamicForm/ExportTemplates").InnerText = "True", True, False)
+            _ExportImages = (_xmlDoc.SelectSingleNode("/SysatroDynamicForm/ExportImages").InnerText = "True")
+            _ExportTemplates = (_xmlDoc.SelectSingleNode("/SysatroDynamicForm/ExportTemplates").InnerText = "True")
 
 
             For Each _xmlNode In _xmlDoc.SelectNodes("/SysatroDynamicForm/Controls/Control")
@@ -71,11 +70,10 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                             Dim _controlData As String = _xmlNode.SelectSingleNode("ControlData").InnerText
                             Dim base64Img As String = _controlData.Substring(0, _controlData.IndexOf(","))
                             _controlData = _controlData.Substring(_controlData.IndexOf(",") + 1)
-                            Dim _gn As New GenFunction
                             Dim _imageBytes As Byte() = Convert.FromBase64String(_controlData)
 
                             Dim _uploadName As String = "/DynamicFormTemplates/IMAGE_" & dto.EdnSlno & "_" & DateTime.Now.ToString("yyyyMMddHHmmss") & Rnd(4000) & ".png"
-                            If _gn.FtpUploadFile(_imageBytes, (dtoHospObj.FtpImagePath & _uploadName), dtoHospObj.FtpUserName, dtoHospObj.FtpPassword) Then
+                            If _genFun.FtpUploadFile(_imageBytes, (dtoHospObj.FtpImagePath & _uploadName), dtoHospObj.FtpUserName, dtoHospObj.FtpPassword) Then
                                 dto.EdcControlData = _uploadName
                             Else
                                 dto.EdcControlData = ""
@@ -129,24 +127,21 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
         Try
             Return "data:image/png;base64, " & Convert.ToBase64String(GetImageFromUrl(sFile))
         Catch ex As Exception
-            Dim gnF As New GenFunction
-            gnF.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name() & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name() & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
             Return ""
         End Try
     End Function
     Private Function GetImageFromUrl(ByVal Url As String) As Byte()
         Using webClient As New WebClient()
-            Dim imageBytes As Byte() = webClient.DownloadData(Url)
-            Return imageBytes
+            Return webClient.DownloadData(Url)
         End Using
     End Function
     Protected Sub btnUploadXMl_ServerClick(sender As Object, e As System.EventArgs) Handles btnUploadXMl.ServerClick
         Dim IsNewGroup As Boolean = False
         Dim _SubmenuId As String = ""
-        Dim _page As String = ""
+        Dim _page As Long
         Try
 
-            Dim _genFun As New GenFunction
             Dim _emrDyForm As New EMRIPDynamicPageGenerationMasterBLL
 
             Dim _file As String = New StreamReader(fileupXML.PostedFile.InputStream).ReadToEnd()
@@ -297,7 +292,6 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
         Dim _genFun As New GenFunction
         Dim _ScriptDict As New Dictionary(Of String, String)
-        Dim _StringScript As String = ""
 
         Try
             Dim _EmrIp As New EMRIPDynamicPageGenerationMasterBLL
@@ -352,24 +346,20 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
         Dim _genFun As New GenFunction
         Dim _menuDict As New Dictionary(Of String, String)
         Try
-            Dim dtSubMenu As New DataTable
-            Dim _mnuData As String
+            Dim dtSubMenu As DataTable
             Dim bllMenu As New MenuBLL
             Dim _menu As String
             Dim _action As String = ""
 
             dtSubMenu = bllMenu.GetAllSubMenu(_ModuleCode, _MenuType)
-            _mnuData = ""
             _menu = ""
             If dtSubMenu.Rows.Count > 0 Then
                 For i As Integer = 0 To dtSubMenu.Rows.Count - 1
 
                     If i = 0 Then
-                        _mnuData = _menu & "<option  selected='selected' value='" & dtSubMenu.Rows(i).Item("NMAIN_MENU").ToString() & "'>" & HttpUtility.HtmlEncode(dtSubMenu.Rows(i).Item("SUBMENU_NAME").ToString()) & "</option>"
-                        _menu = _mnuData
+                        _menu = _menu & "<option  selected='selected' value='" & dtSubMenu.Rows(i).Item("NMAIN_MENU").ToString() & "'>" & HttpUtility.HtmlEncode(dtSubMenu.Rows(i).Item("SUBMENU_NAME").ToString()) & "</option>"
                     Else
-                        _mnuData = _menu & "<option value='" & dtSubMenu.Rows(i).Item("NMAIN_MENU").ToString() & "'>" & HttpUtility.HtmlEncode(dtSubMenu.Rows(i).Item("SUBMENU_NAME").ToString()) & "</option>"
-                        _menu = _mnuData
+                        _menu = _menu & "<option value='" & dtSubMenu.Rows(i).Item("NMAIN_MENU").ToString() & "'>" & HttpUtility.HtmlEncode(dtSubMenu.Rows(i).Item("SUBMENU_NAME").ToString()) & "</option>"
                     End If
 
 
@@ -392,7 +382,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
             _menuDict.Add("_StringAction", _action)
 
             Dim _emrIp As New EMRIPDynamicPageGenerationMasterBLL
-            Dim _dtMasterPage As New DataTable
+            Dim _dtMasterPage As DataTable
             Dim _strMasterPageList As String = ""
             If _IpOpOr = "O" Then
                 _dtMasterPage = _emrIp.GetMasterPageList("", False, False)

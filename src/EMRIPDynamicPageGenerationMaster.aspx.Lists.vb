@@ -12,7 +12,6 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
     Public Sub LoadPriorPageList()
         Dim dtPages As DataTable
         Dim objBll As New EMRIPDynamicPageGenerationMasterBLL()
-        dtPages = New DataTable()
         ' Only "O" and "I" are recognised; any other value, including empty, loads the list with
         ' the third flag set.
         Select Case hdnPageForIPOP.Value
@@ -39,7 +38,6 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
     Public Sub LoadSubmenuForModule(ByVal _ModuleCode As String, ByVal _MenuType As String)
         Dim dtSubMenu As DataTable
         Dim objMenuBll As New MenuBLL()
-        dtSubMenu = New DataTable()
         dtSubMenu = objMenuBll.GetAllSubMenu(_ModuleCode, _MenuType)
         SelSubMenu.DataTextField = "SUBMENU_NAME"
         SelSubMenu.DataValueField = "NMAIN_MENU"
@@ -59,7 +57,6 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
     Public Sub LoadAllMasterPageList()
         Dim dtPages As DataTable
         Dim objBll As New EMRIPDynamicPageGenerationMasterBLL()
-        dtPages = New DataTable()
         Dim i, j, k As Integer
         ' The IPOP column tags each row with the list it came from: "I", "O", or "R" when neither
         ' radio button is checked.
@@ -89,7 +86,6 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
     Public Sub LoadAllWebMenu(ByVal _pageType As String)
         Dim dtMenu As DataTable
         Dim objMenuBll As New MenuBLL()
-        dtMenu = New DataTable()
         ' Every page type other than "I", including empty, is mapped to the "WE" menu type.
         If _pageType = "I" Then
             _pageType = "WI"
@@ -110,7 +106,6 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
     Public Sub LoadPageListBasedOnParentForm(ByVal _pageType As String)
         Dim dtControls As DataTable
         Dim objBll As New EMRIPDynamicPageGenerationMasterBLL()
-        dtControls = New DataTable()
         Try
             dtControls = objBll.GetControlsofPrior(_pageType, "")
             If dtControls.Rows.Count > 0 Then

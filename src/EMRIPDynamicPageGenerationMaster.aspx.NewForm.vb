@@ -116,7 +116,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                     ' The menu entry is written first, and the page record is saved only when that
                     ' insert succeeds. The final flag tells the insert whether to start a new
                     ' group or use the selected sub-menu.
-                    If PageMasterBLL.AddNewFormToWebMenu(NewFormDto, IPOP, IIf(rdoNewGroup.Checked = True, True, False), vModule, vTreeID) Then
+                    If PageMasterBLL.AddNewFormToWebMenu(NewFormDto, IPOP, rdoNewGroup.Checked, vModule, vTreeID) Then
                         'Insert to db
                         If PageMasterBLL.AddControl(NewFormDto) Then
                             'Visisble page create button

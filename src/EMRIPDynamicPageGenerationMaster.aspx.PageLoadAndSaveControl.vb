@@ -27,7 +27,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
         ' The key is made from the time plus Rnd so that each call registers its own block;
         ' RegisterClientScriptBlock skips a second block with the same type and key.
-        ScriptManager.RegisterClientScriptBlock(Me, Me.[GetType](), _
+        ScriptManager.RegisterClientScriptBlock(Me, Me.GetType(), _
              (DateTime.Now.ToString("yyyyMMddHHmmss") & Rnd(500)), sScript, True)
     End Sub
 
@@ -47,14 +47,12 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
     End Function
 
     Private Sub GetAllControlsForDataLinking(PageType As String)
-        Dim genfunc As New GenFunction()
         Try
 
 
-            Dim LinkableControlTypes As [String]() = {"TEXTAREA", "TEXTAREASMALL", "DBLTEXTAREA", "TEXTDROPDOWN", "TEXTBOX", "CHECKTEXTBOX", "CHECKTEXTBOXSMALL"}
+            Dim LinkableControlTypes As String() = {"TEXTAREA", "TEXTAREASMALL", "DBLTEXTAREA", "TEXTDROPDOWN", "TEXTBOX", "CHECKTEXTBOX", "CHECKTEXTBOXSMALL"}
             Dim EMRIPDynamicPageGenerationMasterBLL As New EMRIPDynamicPageGenerationMasterBLL()
-            Dim dtAllControls As New DataTable()
-            dtAllControls = EMRIPDynamicPageGenerationMasterBLL.GenerateTreeForType(PageType)
+            Dim dtAllControls As DataTable = EMRIPDynamicPageGenerationMasterBLL.GenerateTreeForType(PageType)
             ' Only free-text style controls can be listed for data linking. CopyToDataTable throws
             ' on an empty result, so a page with none of these types binds an empty copy of the
             ' table instead.
@@ -83,7 +81,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
             rptrLinkControlListing.DataSource = dtFiltered
             rptrLinkControlListing.DataBind()
         Catch ex As Exception
-            genfunc.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
     End Sub
 
@@ -115,9 +113,8 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
             End If
 
 
-            Dim _HospitalSettingsDto As New HospitalSettingsDto
             Dim _SettingsBLL As New SettingsBLL()
-            _HospitalSettingsDto = _SettingsBLL.GetHospitalSettings
+            Dim _HospitalSettingsDto As HospitalSettingsDto = _SettingsBLL.GetHospitalSettings
 
             ' A trailing slash is added so that image file names can be appended directly.
             hdnhttppath.Value = _HospitalSettingsDto.WebImagePath + "/"

@@ -14,12 +14,4 @@ Namespace Cylaza.Mediware.CAS.Core
         Public Property TemplateDescription As String
     End Class
 
-    ''' <summary>Created by the designer page but never used by it.</summary>
-    Public Class EclaimResubmissionDto
-    End Class
-
-    ''' <summary>Created by the designer page but never used by it.</summary>
-    Public Class EMRIPDynamicPageGenerationDto
-    End Class
-
 End Namespace

@@ -39,8 +39,4 @@ Namespace Cylaza.Mediware.CAS.Domain
         End Function
     End Class
 
-    ''' <summary>Created by the designer page but never used by it.</summary>
-    Public Class EClaimBLL
-    End Class
-
 End Namespace
