@@ -553,11 +553,11 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
             End If
 
-            Dim sw2 As New StringWriter
-            Dim writer2 As New XmlTextWriter(sw2)
-            doc.WriteTo(writer2)
+            Dim sw As New StringWriter
+            Dim writer As New XmlTextWriter(sw)
+            doc.WriteTo(writer)
 
-            Return sw2.ToString()
+            Return sw.ToString()
         Catch ex As Exception
             _genFun.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
             Return ""

@@ -27,9 +27,8 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
             'Class="RightDiv"
             Dim CtrlValueDiv As New HtmlGenericControl("div")
             Dim ToolTipDiv As New HtmlGenericControl("div")
-            Dim ToolTipUL As New HtmlGenericControl("ul")
 
-            Dim PlusUl As New HtmlGenericControl("ul")
+            Dim ToolTipUL As New HtmlGenericControl("ul")
 
 
             Dim ToolTipPlusLI As New HtmlGenericControl("li")
@@ -592,13 +591,13 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
             ' The order added here is the toolbar order: Insert Before, Move Up, Settings, Move
             ' Down, Insert After.
-            PlusUl.Controls.Add(ToolTipPlusLI)
-            PlusUl.Controls.Add(ToolTipUpLI)
-            PlusUl.Controls.Add(ToolTipPenLI)
-            PlusUl.Controls.Add(ToolTipDownLI)
-            PlusUl.Controls.Add(ToolTipMinusLI)
+            ToolTipUL.Controls.Add(ToolTipPlusLI)
+            ToolTipUL.Controls.Add(ToolTipUpLI)
+            ToolTipUL.Controls.Add(ToolTipPenLI)
+            ToolTipUL.Controls.Add(ToolTipDownLI)
+            ToolTipUL.Controls.Add(ToolTipMinusLI)
 
-            ToolTipDiv.Controls.Add(PlusUl)
+            ToolTipDiv.Controls.Add(ToolTipUL)
 
             ' The name div, value div and toolbar are always added in this order, whatever the
             ' field kind.

@@ -32,9 +32,9 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
             _DtTree = _EMRIPDynamicPageGenerationMasterBLL.GenerateTreeForType(_PgType)
             If Not IsNothing(_DtTree) Then
-                Dim _dttempTree As New DataTable
+                Dim _dtPriorTree As New DataTable
                 If Not IsDBNull(_DtTree.Rows(0).Item("EDN_PARENTFORM")) Then
-                    _dttempTree = _EMRIPDynamicPageGenerationMasterBLL.GenerateTreeForType(_DtTree.Rows(0).Item("EDN_PARENTFORM"))
+                    _dtPriorTree = _EMRIPDynamicPageGenerationMasterBLL.GenerateTreeForType(_DtTree.Rows(0).Item("EDN_PARENTFORM"))
                 End If
 
 
@@ -62,15 +62,15 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                         If Not IsDBNull(_DtTree.Rows(i)("EDC_CONTROLSTYLE")) Then
                             txtCommonStyles.Value = _DtTree.Rows(i)("EDC_CONTROLSTYLE").ToString
 
-                            Dim _Temp As String = ""
-                            _Temp = _DtTree.Rows(i)("EDC_CONTROLSTYLE").ToString
-                            If _Temp.Trim.Length > 0 Then
-                                If _Temp.Trim.Substring(_Temp.Trim.Length - 1, 1) = "|" Then
-                                    _Temp = _Temp.Trim.Remove(_Temp.Trim.Length - 1, 1)
+                            Dim _commonStyle As String = ""
+                            _commonStyle = _DtTree.Rows(i)("EDC_CONTROLSTYLE").ToString
+                            If _commonStyle.Trim.Length > 0 Then
+                                If _commonStyle.Trim.Substring(_commonStyle.Trim.Length - 1, 1) = "|" Then
+                                    _commonStyle = _commonStyle.Trim.Remove(_commonStyle.Trim.Length - 1, 1)
                                 End If
                             End If
 
-                            _pageStyles = _pageStyles & _Temp & " " & vbCrLf
+                            _pageStyles = _pageStyles & _commonStyle & " " & vbCrLf
                         Else
                             txtCommonStyles.Value = ""
                         End If
@@ -78,7 +78,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
 
                     If Not IsDBNull(_DtTree.Rows(i)("EDC_CONTROLTYPE")) Then
-                        Dim _LabelControl As Object = New Object
+                        Dim _AltControl As Object = New Object
                         Dim NewGenControl As Object = New Object
 
 
@@ -127,14 +127,14 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
                             Case "DBLTEXTAREA"
 
-                                _LabelControl = New HtmlTextArea
+                                _AltControl = New HtmlTextArea
                                 NewGenControl = New HtmlTextArea
                                 NewGenControl.id = _DtTree.Rows(i).Item("EDN_SLNO")
-                                _LabelControl.id = "TextAreaFor_" & _DtTree.Rows(i).Item("EDN_SLNO")
+                                _AltControl.id = "TextAreaFor_" & _DtTree.Rows(i).Item("EDN_SLNO")
 
                                 Dim _DdlValue() As String = _DtTree.Rows(i).Item("EDC_CONTROLDATA").ToString.Split(">")
 
-                                _LabelControl.Value = _DdlValue(1)
+                                _AltControl.Value = _DdlValue(1)
                                 NewGenControl.Value = _DdlValue(0)
 
 
@@ -163,29 +163,29 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                                 End If
 
 
-                                NewDivcontrol.Controls.Add(AddLabelForControl(_DtTree.Rows(i).Item("EDC_DESC"), NewGenControl, _DtTree.Rows(i).Item("EDC_CONTROLTYPE"), _LabelControl))
+                                NewDivcontrol.Controls.Add(AddLabelForControl(_DtTree.Rows(i).Item("EDC_DESC"), NewGenControl, _DtTree.Rows(i).Item("EDC_CONTROLTYPE"), _AltControl))
 
                                 _stackForGroupDivHierarchy.Push(NewDivcontrol)
                                 NewDivcontrol = New HtmlGenericControl("div")
 
-                                Dim colid As String = ""
-                                Dim CurrentLevelSlno As String
+                                Dim divVisible As String = ""
+                                Dim NextRowParentSlno As String
                                 If i + 1 >= _DtTree.Rows.Count Then
-                                    CurrentLevelSlno = 0
+                                    NextRowParentSlno = 0
                                 Else
                                     If IsDBNull(_DtTree.Rows(i + 1)("EDN_PARENTSLNO")) Then
-                                        CurrentLevelSlno = 0
+                                        NextRowParentSlno = 0
                                     Else
-                                        CurrentLevelSlno = _DtTree.Rows(i + 1)("EDN_PARENTSLNO").ToString
+                                        NextRowParentSlno = _DtTree.Rows(i + 1)("EDN_PARENTSLNO").ToString
                                     End If
                                 End If
 
 
-                                If _DtTree.Rows(i)("EDN_SLNO").ToString = CurrentLevelSlno Then
+                                If _DtTree.Rows(i)("EDN_SLNO").ToString = NextRowParentSlno Then
 
-                                    NewDivcontrol = CreateNewDiv(_DtTree.Rows(i).Item("EDC_DESC"), _DtTree.Rows(i).Item("EDN_SLNO"), colid, True)
+                                    NewDivcontrol = CreateNewDiv(_DtTree.Rows(i).Item("EDC_DESC"), _DtTree.Rows(i).Item("EDN_SLNO"), divVisible, True)
                                 Else
-                                    NewDivcontrol.Controls.Add(CreateNewDiv(_DtTree.Rows(i).Item("EDC_DESC"), _DtTree.Rows(i).Item("EDN_SLNO"), colid, True))
+                                    NewDivcontrol.Controls.Add(CreateNewDiv(_DtTree.Rows(i).Item("EDC_DESC"), _DtTree.Rows(i).Item("EDN_SLNO"), divVisible, True))
                                 End If
 
 
@@ -209,8 +209,8 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                                     Next
                                 End If
                                 If colids.Length > 1 Then
-                                    Dim SecondPArt() As String = colids(1).Split("|")
-                                    For Each _l As String In SecondPArt
+                                    Dim SecondPart() As String = colids(1).Split("|")
+                                    For Each _l As String In SecondPart
                                         If _l.Trim.Length > 0 Then
                                             If _l.Trim.Length > 0 Then
                                                 If _l.Trim.Substring(_l.Trim.Length - 1, 1) = "|" Then
@@ -332,7 +332,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
                             Case "DROPDOWNFREETEXT"
 
-                                _LabelControl = New HtmlTextArea
+                                _AltControl = New HtmlTextArea
                                 NewGenControl = New DropDownList
 
                                 Dim _Datasource As DataTable
@@ -340,11 +340,11 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
                                 NewGenControl.id = _DtTree.Rows(i).Item("EDN_SLNO")
 
-                                _LabelControl.id = "TextAreaFor_" & _DtTree.Rows(i).Item("EDN_SLNO")
+                                _AltControl.id = "TextAreaFor_" & _DtTree.Rows(i).Item("EDN_SLNO")
 
                                 Dim _DdlValue() As String = _DtTree.Rows(i).Item("EDC_CONTROLDATA").ToString.Split(">")
 
-                                _LabelControl.Value = _DdlValue(0)
+                                _AltControl.Value = _DdlValue(0)
 
 
                                 NewGenControl.DataTextField = "text"
@@ -369,7 +369,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
                             Case "TEXTDROPDOWN"
 
-                                _LabelControl = New TextBox
+                                _AltControl = New TextBox
                                 NewGenControl = New DropDownList
 
                                 Dim _Datasource As DataTable
@@ -377,11 +377,11 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
                                 NewGenControl.id = _DtTree.Rows(i).Item("EDN_SLNO")
 
-                                _LabelControl.id = "TextBoxFor_" & _DtTree.Rows(i).Item("EDN_SLNO")
+                                _AltControl.id = "TextBoxFor_" & _DtTree.Rows(i).Item("EDN_SLNO")
 
                                 Dim _DdlValue() As String = _DtTree.Rows(i).Item("EDC_CONTROLDATA").ToString.Split(">")
 
-                                _LabelControl.Text = _DdlValue(0)
+                                _AltControl.Text = _DdlValue(0)
 
 
                                 NewGenControl.DataTextField = "text"
@@ -511,24 +511,24 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                                 _stackForGroupDivHierarchy.Push(NewDivcontrol)
                                 NewDivcontrol = New HtmlGenericControl("div")
 
-                                Dim colid As String = ""
-                                Dim CurrentLevelSlno As String
+                                Dim divVisible As String = ""
+                                Dim NextRowParentSlno As String
 
                                 If i + 1 >= _DtTree.Rows.Count Then
-                                    CurrentLevelSlno = 0
+                                    NextRowParentSlno = 0
                                 Else
                                     If IsDBNull(_DtTree.Rows(i + 1)("EDN_PARENTSLNO")) Then
-                                        CurrentLevelSlno = 0
+                                        NextRowParentSlno = 0
                                     Else
-                                        CurrentLevelSlno = _DtTree.Rows(i + 1)("EDN_PARENTSLNO").ToString
+                                        NextRowParentSlno = _DtTree.Rows(i + 1)("EDN_PARENTSLNO").ToString
                                     End If
                                 End If
 
 
-                                If _DtTree.Rows(i)("EDN_SLNO").ToString = CurrentLevelSlno Then
-                                    NewDivcontrol = CreateNewDiv(_DtTree.Rows(i).Item("EDC_DESC"), _DtTree.Rows(i).Item("EDN_SLNO"), colid, True)
+                                If _DtTree.Rows(i)("EDN_SLNO").ToString = NextRowParentSlno Then
+                                    NewDivcontrol = CreateNewDiv(_DtTree.Rows(i).Item("EDC_DESC"), _DtTree.Rows(i).Item("EDN_SLNO"), divVisible, True)
                                 Else
-                                    NewDivcontrol.Controls.Add(CreateNewDiv(_DtTree.Rows(i).Item("EDC_DESC"), _DtTree.Rows(i).Item("EDN_SLNO"), colid, True))
+                                    NewDivcontrol.Controls.Add(CreateNewDiv(_DtTree.Rows(i).Item("EDC_DESC"), _DtTree.Rows(i).Item("EDN_SLNO"), divVisible, True))
                                 End If
 
 
@@ -695,7 +695,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
                                 Dim priorControls As DataRow
                                 ' A form without a prior form has an empty tree with no columns to select from.
-                                If _dttempTree.Columns.Contains("EDN_SLNO") Then priorControls = _dttempTree.Select("EDN_SLNO='" & _DtTree.Rows(i).Item("EDC_CONTROLDATA") & "'").FirstOrDefault
+                                If _dtPriorTree.Columns.Contains("EDN_SLNO") Then priorControls = _dtPriorTree.Select("EDN_SLNO='" & _DtTree.Rows(i).Item("EDC_CONTROLDATA") & "'").FirstOrDefault
 
                                 NewGenControl = New HtmlGenericControl("div")
                                 NewGenControl.id = _DtTree.Rows(i).Item("EDN_SLNO")
@@ -787,14 +787,14 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
 
                         If _level = Convert.ToInt32(_DtTree.Rows(i).Item("Level")) Then
-                            NewDivcontrol.Controls.Add(AddLabelForControl(_DtTree.Rows(i).Item("EDC_DESC"), NewGenControl, _DtTree.Rows(i).Item("EDC_CONTROLTYPE"), _LabelControl))
+                            NewDivcontrol.Controls.Add(AddLabelForControl(_DtTree.Rows(i).Item("EDC_DESC"), NewGenControl, _DtTree.Rows(i).Item("EDC_CONTROLTYPE"), _AltControl))
                             _level = Convert.ToInt32(_DtTree.Rows(i).Item("Level"))
 
                         ElseIf _level < Convert.ToInt32(_DtTree.Rows(i).Item("Level")) And IsDBNull(_DtTree.Rows(i - 1).Item("EDC_CONTROLTYPE")) Then
-                            NewDivcontrol.Controls.Add(AddLabelForControl(_DtTree.Rows(i).Item("EDC_DESC"), NewGenControl, _DtTree.Rows(i).Item("EDC_CONTROLTYPE"), _LabelControl))
+                            NewDivcontrol.Controls.Add(AddLabelForControl(_DtTree.Rows(i).Item("EDC_DESC"), NewGenControl, _DtTree.Rows(i).Item("EDC_CONTROLTYPE"), _AltControl))
                             _level = Convert.ToInt32(_DtTree.Rows(i).Item("Level"))
                         ElseIf _level < Convert.ToInt32(_DtTree.Rows(i).Item("Level")) And Not IsDBNull(_DtTree.Rows(i - 1).Item("EDC_CONTROLTYPE")) Then
-                            Dim _sep As String = ""
+                            Dim divVisible As String = ""
 
                             If Not (_DtTree.Rows(i - 1)("EDC_CONTROLTYPE").ToString.Trim = "NEWDIV" Or _DtTree.Rows(i - 1)("EDC_CONTROLTYPE").ToString.Trim = "JUMPCHECKBOX") Then
                                 'Create a new div
@@ -803,10 +803,10 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                                 NewDivcontrol.Controls.Add(_Dv)
 
                                 _stackForGroupDivHierarchy.Push(NewDivcontrol)
-                                NewDivcontrol = CreateNewDiv(_DtTree.Rows(i - 1).Item("EDC_DESC"), _DtTree.Rows(i - 1).Item("EDN_SLNO"), _sep, False)
+                                NewDivcontrol = CreateNewDiv(_DtTree.Rows(i - 1).Item("EDC_DESC"), _DtTree.Rows(i - 1).Item("EDN_SLNO"), divVisible, False)
                             End If
 
-                            NewDivcontrol.Controls.Add(AddLabelForControl(_DtTree.Rows(i).Item("EDC_DESC"), NewGenControl, _DtTree.Rows(i).Item("EDC_CONTROLTYPE"), _LabelControl))
+                            NewDivcontrol.Controls.Add(AddLabelForControl(_DtTree.Rows(i).Item("EDC_DESC"), NewGenControl, _DtTree.Rows(i).Item("EDC_CONTROLTYPE"), _AltControl))
 
                             _level = Convert.ToInt32(_DtTree.Rows(i).Item("Level"))
                         ElseIf _level > Convert.ToInt32(_DtTree.Rows(i).Item("Level")) And Not IsDBNull(_DtTree.Rows(i).Item("EDC_CONTROLTYPE")) Then
@@ -826,7 +826,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                             End While
                             If _DtTree.Rows(i)("EDC_CONTROLTYPE") <> "NEWDIV" And _DtTree.Rows(i)("EDC_CONTROLTYPE") <> "JUMPCHECKBOX" Then
                                 _requiredDiv = _stackForGroupDivHierarchy.Pop
-                                _requiredDiv.Controls.Add(AddLabelForControl(_DtTree.Rows(i).Item("EDC_DESC"), NewGenControl, _DtTree.Rows(i).Item("EDC_CONTROLTYPE"), _LabelControl))
+                                _requiredDiv.Controls.Add(AddLabelForControl(_DtTree.Rows(i).Item("EDC_DESC"), NewGenControl, _DtTree.Rows(i).Item("EDC_CONTROLTYPE"), _AltControl))
                                 NewDivcontrol = _requiredDiv
                                 _level = Convert.ToInt32(_DtTree.Rows(i).Item("Level"))
                             End If
@@ -844,13 +844,13 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
 
                 _stackForGroupDivHierarchy.Push(NewDivcontrol)
 
-                Dim _Dv1, _Dv2 As New HtmlGenericControl
+                Dim _parentDiv, _childDiv As New HtmlGenericControl
 
                 While _stackForGroupDivHierarchy.Count > 1
-                    _Dv2 = _stackForGroupDivHierarchy.Pop
-                    _Dv1 = _stackForGroupDivHierarchy.Pop()
-                    _Dv1.Controls.Add(_Dv2)
-                    _stackForGroupDivHierarchy.Push(_Dv1)
+                    _childDiv = _stackForGroupDivHierarchy.Pop
+                    _parentDiv = _stackForGroupDivHierarchy.Pop()
+                    _parentDiv.Controls.Add(_childDiv)
+                    _stackForGroupDivHierarchy.Push(_parentDiv)
                 End While
 
 

@@ -54,18 +54,18 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
             Dim newHtmlTable As New HtmlControls.HtmlTable()
             Dim newTR As New HtmlControls.HtmlTableRow()
 
-            Dim newTD3 As New HtmlControls.HtmlTableCell()
+            Dim newTD As New HtmlControls.HtmlTableCell()
 
-            Dim newImg1 As New HtmlControls.HtmlGenericControl("img")
-            Dim newImg2 As New HtmlControls.HtmlGenericControl("img")
-            Dim newImg3 As New HtmlControls.HtmlGenericControl("img")
-            Dim newImg4 As New HtmlControls.HtmlGenericControl("img")
-            Dim newImg5 As New HtmlControls.HtmlGenericControl("img")
+            Dim newImgMoveUp As New HtmlControls.HtmlGenericControl("img")
+            Dim newImgMoveDown As New HtmlControls.HtmlGenericControl("img")
+            Dim newImgSetting As New HtmlControls.HtmlGenericControl("img")
+            Dim newImgInsBefore As New HtmlControls.HtmlGenericControl("img")
+            Dim newImgInsAfter As New HtmlControls.HtmlGenericControl("img")
 
             ' New Tool Tip 
 
-            Dim newTooTipdiv As New HtmlControls.HtmlGenericControl("div")
-            newTooTipdiv.Attributes.Add("class", "divToolTip")
+            Dim newToolTipDiv As New HtmlControls.HtmlGenericControl("div")
+            newToolTipDiv.Attributes.Add("class", "divToolTip")
             Dim NewUlContainer As New HtmlControls.HtmlGenericControl("ul")
             Dim newLiInsB As New HtmlControls.HtmlGenericControl("li")
             Dim newLiMoveUp As New HtmlControls.HtmlGenericControl("li")
@@ -96,39 +96,39 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
             newLiMoveDwn.Attributes.Add("class", "ToolTipLi")
             newLiInsAfter.Attributes.Add("class", "ToolTipLi")
 
-            newImg2.Attributes.Add("class", "btnControlEdit btnControlMoveDown")
-            newImg1.Attributes.Add("class", "btnControlEdit btnControlMoveUp")
-            newImg3.Attributes.Add("class", "btnControlEdit btnControlShowAddCntrl")
-            newImg4.Attributes.Add("class", "btnInsertBefore")
-            newImg5.Attributes.Add("class", "btnInsertAfter")
-            newImg2.Attributes.Add("src", "../img/ArrowDown.png")
-            newImg1.Attributes.Add("src", "../img/ArrowUp.png")
-            newImg3.Attributes.Add("src", "../img/hammer.png")
-            newImg4.Attributes.Add("src", "../img/Insert_before_after.png")
-            newImg5.Attributes.Add("src", "../img/Insert_before_after.png")
-            newImg2.Attributes.Add("title", "Move Down")
-            newImg1.Attributes.Add("title", "Move Up")
-            newImg3.Attributes.Add("title", "Settings")
-            newImg4.Attributes.Add("title", "Insert Before")
-            newImg5.Attributes.Add("title", "Insert After")
+            newImgMoveDown.Attributes.Add("class", "btnControlEdit btnControlMoveDown")
+            newImgMoveUp.Attributes.Add("class", "btnControlEdit btnControlMoveUp")
+            newImgSetting.Attributes.Add("class", "btnControlEdit btnControlShowAddCntrl")
+            newImgInsBefore.Attributes.Add("class", "btnInsertBefore")
+            newImgInsAfter.Attributes.Add("class", "btnInsertAfter")
+            newImgMoveDown.Attributes.Add("src", "../img/ArrowDown.png")
+            newImgMoveUp.Attributes.Add("src", "../img/ArrowUp.png")
+            newImgSetting.Attributes.Add("src", "../img/hammer.png")
+            newImgInsBefore.Attributes.Add("src", "../img/Insert_before_after.png")
+            newImgInsAfter.Attributes.Add("src", "../img/Insert_before_after.png")
+            newImgMoveDown.Attributes.Add("title", "Move Down")
+            newImgMoveUp.Attributes.Add("title", "Move Up")
+            newImgSetting.Attributes.Add("title", "Settings")
+            newImgInsBefore.Attributes.Add("title", "Insert Before")
+            newImgInsAfter.Attributes.Add("title", "Insert After")
 
             ' All five buttons carry the same id; with no _ControlId it is an empty string.
-            newImg2.Attributes.Add("data-cntrid", _ControlId)
-            newImg1.Attributes.Add("data-cntrid", _ControlId)
-            newImg3.Attributes.Add("data-cntrid", _ControlId)
-            newImg4.Attributes.Add("data-cntrid", _ControlId)
-            newImg5.Attributes.Add("data-cntrid", _ControlId)
+            newImgMoveDown.Attributes.Add("data-cntrid", _ControlId)
+            newImgMoveUp.Attributes.Add("data-cntrid", _ControlId)
+            newImgSetting.Attributes.Add("data-cntrid", _ControlId)
+            newImgInsBefore.Attributes.Add("data-cntrid", _ControlId)
+            newImgInsAfter.Attributes.Add("data-cntrid", _ControlId)
 
-            newTD3.Attributes.Add("Class", "TDisplay Control")
+            newTD.Attributes.Add("Class", "TDisplay Control")
             ' Setting InnerText replaces the cell's child controls with the text, so it must come
             ' before the tooltip is added below or the toolbar would be wiped out.
-            newTD3.InnerText = LblName
+            newTD.InnerText = LblName
 
-            newLiInsB.Controls.Add(newImg4)
-            newLiMoveUp.Controls.Add(newImg1)
-            newLiSetting.Controls.Add(newImg3)
-            newLiMoveDwn.Controls.Add(newImg2)
-            newLiInsAfter.Controls.Add(newImg5)
+            newLiInsB.Controls.Add(newImgInsBefore)
+            newLiMoveUp.Controls.Add(newImgMoveUp)
+            newLiSetting.Controls.Add(newImgSetting)
+            newLiMoveDwn.Controls.Add(newImgMoveDown)
+            newLiInsAfter.Controls.Add(newImgInsAfter)
 
             newLiMoveUp.Controls.Add(spanMoveUp)
             newLiMoveDwn.Controls.Add(spanMoveDown)
@@ -143,11 +143,11 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
             NewUlContainer.Controls.Add(newLiSetting)
             NewUlContainer.Controls.Add(newLiMoveDwn)
             NewUlContainer.Controls.Add(newLiInsAfter)
-            newTooTipdiv.Controls.Add(NewUlContainer)
+            newToolTipDiv.Controls.Add(NewUlContainer)
 
-            newTD3.Controls.Add(newTooTipdiv)
+            newTD.Controls.Add(newToolTipDiv)
 
-            newTR.Controls.Add(newTD3)
+            newTR.Controls.Add(newTD)
 
             newHtmlTable.Controls.Add(newTR)
 
