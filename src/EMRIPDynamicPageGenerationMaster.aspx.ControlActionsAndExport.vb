@@ -56,14 +56,14 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
         LoadPageListBasedOnParentForm(hdnPageType.Value)
         txtControlLabel.Focus()
 
-        Dim mtdto As New EMRIPDynamicPageGenerationMasterDto
-        Dim mtbll As New EMRIPDynamicPageGenerationMasterBLL
+        Dim dto As New EMRIPDynamicPageGenerationMasterDto
+        Dim bll As New EMRIPDynamicPageGenerationMasterBLL
 
-        mtdto.EdnType = hdnPageType.Value
-        mtdto.EdnSlno = hdnCurObjectId.Value
+        dto.EdnType = hdnPageType.Value
+        dto.EdnSlno = hdnCurObjectId.Value
 
-        mtdto = mtbll.GetControlProperty(mtdto)
-        hdnParentID.Value = mtdto.EdnParentTSlno
+        dto = bll.GetControlProperty(dto)
+        hdnParentID.Value = dto.EdnParentTSlno
 
     End Sub
 

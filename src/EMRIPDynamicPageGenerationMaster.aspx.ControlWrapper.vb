@@ -525,15 +525,15 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
                     ToolTipDownLI.Controls.Add(ImgDown)
                     ToolTipMinusLI.Controls.Add(ImgMinus)
                 Case "IMAGEEDITOR", "IMAGEDRAW"
-                    Dim d2 As New HtmlGenericControl("div")
+                    Dim dv As New HtmlGenericControl("div")
                     CtrlNamediv.InnerText = LblName
 
                     CtrlNamediv.Attributes.Add("style", "display:none")
                     ' With position:relative on this wrapper, any absolutely positioned content
                     ' inside it is placed relative to the wrapper, not to an outer ancestor.
-                    d2.Attributes.Add("style", "position:relative;")
-                    d2.Controls.Add(_htmlObj)
-                    CtrlValueDiv.Controls.Add(d2)
+                    dv.Attributes.Add("style", "position:relative;")
+                    dv.Controls.Add(_htmlObj)
+                    CtrlValueDiv.Controls.Add(dv)
                     CtrlValueDiv.Attributes.Add("style", "width:100%;")
 
                     'To Add Toooltip for each Image.
