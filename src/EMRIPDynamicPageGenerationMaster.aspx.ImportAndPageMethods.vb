@@ -147,7 +147,7 @@ Partial Class EMR_EMRIPDynamicPageGenerationMaster
             Dim _file As String = New StreamReader(fileupXML.PostedFile.InputStream).ReadToEnd()
 
             Dim OptionMenuType As String = "PM"
-            Dim strPageSetType As String = "PM"
+            Dim strPageSetType As String
 
             If rdoSetToSub.Checked = True Then
                 IsNewGroup = False
